@@ -1,0 +1,65 @@
+Partial Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents CmbBoxGIOut1 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxCROut1 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxCostOut1 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents CmbBoxGIOut4 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxCROut4 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxCostOut4 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents CmbBoxGIOut3 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxCROut3 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxCostOut3 As System.Windows.Forms.ComboBox
+    Friend WithEvents GrpBoxOut2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents CmbBoxGIOut2 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxCROut2 As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxCostOut2 As System.Windows.Forms.ComboBox
+    Friend WithEvents LblmaxDataRateOut2 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents PrgrsBarOut2 As System.Windows.Forms.ProgressBar
+    Friend WithEvents LblmaxDataRateOut3 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents PrgrsBarOut3 As System.Windows.Forms.ProgressBar
+    Friend WithEvents LblmaxDataRateOut4 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents PrgrsBarOut4 As System.Windows.Forms.ProgressBar
+    Friend WithEvents LblRFOn2 As System.Windows.Forms.Label
+    Friend WithEvents LblRFOn3 As System.Windows.Forms.Label
+    Friend WithEvents LblRFOn4 As System.Windows.Forms.Label
+    Friend WithEvents LblFreqOut4 As System.Windows.Forms.Label
+    Friend WithEvents LblFreqOut3 As System.Windows.Forms.Label
+    Friend WithEvents LblFreqOut2 As System.Windows.Forms.Label
+    Friend WithEvents BtnConfigDACDVBT As System.Windows.Forms.Button
+    Friend WithEvents BtnAnnullaDACDVBT As System.Windows.Forms.Button
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents LblmaxDataRateOut1 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents ListBoxLCN_Output1 As System.Windows.Forms.ListBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents ListBoxPrgsOut1 As System.Windows.Forms.ListBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents PrgrsBarOut1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents ChkBoxRFOut3 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkBoxRFOut2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkBoxRFOut1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox11 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+
+End Class

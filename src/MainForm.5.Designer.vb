@@ -1,0 +1,60 @@
+Partial Public Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BtnConfigTuner4 As System.Windows.Forms.Button
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents ButtonTuner4 As System.Windows.Forms.Button
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents LblInput4Lock As System.Windows.Forms.Label
+    Friend WithEvents ListBoxLCN_Input4 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBoxServiceInput4 As System.Windows.Forms.ListBox
+    Friend WithEvents ListBoxPrgsInput4 As System.Windows.Forms.ListBox
+    Friend WithEvents LblSignalQualityInput4 As System.Windows.Forms.Label
+    Friend WithEvents LblSignalLevelInput4 As System.Windows.Forms.Label
+    Friend WithEvents PrgsBarTuner4Quality As System.Windows.Forms.ProgressBar
+    Friend WithEvents PrgsBarTuner4Level As System.Windows.Forms.ProgressBar
+    Friend WithEvents LblALARMInput4 As System.Windows.Forms.Label
+    Friend WithEvents LabelLNB4 As System.Windows.Forms.Label
+    Friend WithEvents TxtBoxFreqInTun4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4Freq As System.Windows.Forms.Label
+    Friend WithEvents Lbl2Tun4SmblRate As System.Windows.Forms.Label
+    Friend WithEvents TxtBoxSymbRTun4 As System.Windows.Forms.TextBox
+    Friend WithEvents ResendCmd As System.Windows.Forms.Button
+    Friend WithEvents BtnFPGAReset As System.Windows.Forms.Button
+    Friend WithEvents LbldB As System.Windows.Forms.Label
+    Friend WithEvents CmbBoxAttRF As System.Windows.Forms.ComboBox
+    Friend WithEvents LblAttRF As System.Windows.Forms.Label
+    Friend WithEvents LblBarOut1Occup As System.Windows.Forms.Label
+    Friend WithEvents LblBarOut2Occup As System.Windows.Forms.Label
+    Friend WithEvents LblBarOut3Occup As System.Windows.Forms.Label
+    Friend WithEvents LblBarOut4Occup As System.Windows.Forms.Label
+    Friend WithEvents ChkBoxCAM17 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkBoxCAM27 As System.Windows.Forms.CheckBox
+    Friend WithEvents LblFPGAVersion As System.Windows.Forms.Label
+    Friend WithEvents BtnEventAlarm As System.Windows.Forms.Button
+    Friend WithEvents LblTempDAC As System.Windows.Forms.Label
+    Friend WithEvents LabelCount As System.Windows.Forms.Label
+    Friend WithEvents BackgroundWorker_FPGAupdate As System.ComponentModel.BackgroundWorker
+    Private WithEvents TimerTempDAC As System.Windows.Forms.Timer
+    Friend WithEvents BtnDFUmode As System.Windows.Forms.Button
+    Friend WithEvents Lbl_FPGAsw As System.Windows.Forms.Label
+    Friend WithEvents Lbl_MCUVer As System.Windows.Forms.Label
+    Friend WithEvents LblMCUVersion As System.Windows.Forms.Label
+    Friend WithEvents Lbl_ArticoloCodice As System.Windows.Forms.Label
+    Friend WithEvents ProgressBarWait As System.Windows.Forms.ProgressBar
+    Friend WithEvents PanelLNBTune1 As System.Windows.Forms.Panel
+    Friend WithEvents CmbBoxTun1SAT As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxTun1Tone As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxTun1Polarity As System.Windows.Forms.ComboBox
+    Friend WithEvents CmbBoxTun1LNBPower As System.Windows.Forms.ComboBox
+    Friend WithEvents TimerUSBcableRemove As System.Windows.Forms.Timer
+    Friend WithEvents LblReTxCounter As System.Windows.Forms.Label
+    Friend WithEvents Lbl_EEPROM As System.Windows.Forms.Label
+    Friend WithEvents Lbl_EEPROMSize As System.Windows.Forms.Label
+    Private WithEvents TimerCAMmonitor As System.Windows.Forms.Timer
+    Friend WithEvents ChkBoxCAM19 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkBoxCAM18 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkBoxCAM29 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkBoxCAM28 As System.Windows.Forms.CheckBox
+
+End Class
