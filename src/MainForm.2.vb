@@ -393,10 +393,12 @@ Private Sub btnOpenOrClosePort_Click _
         If UserPort1.SelectedPort.IsOpen() Then
             btnOpenOrClosePort.Text = GlobalRM.GetString("strMsgBtnCOMclose")
             BtnConnectToBoard.Visible = True
+            TimerUSBcableRemove.Start()
         End If
 
     Else
         BtnConnectToBoard.Visible = False
+        TimerUSBcableRemove.Stop()
         'Close the selected port.
         UserPort1.CloseComPort(UserPort1.SelectedPort)
 
@@ -501,6 +503,8 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
         If MyPortSettingsDialog.chkOpenComPortOnStartup.Checked = True Then
 
             UserPort1.PortOpen = UserPort1.OpenComPort()
+            TimerUSBcableRemove.Enabled = UserPort1.PortOpen
+            BtnConnectToBoard.Visible = UserPort1.PortOpen
 
 
             ' Form1_Load runs on the UI thread, so AccessForm is called directly without
@@ -754,7 +758,7 @@ End Sub
 Public Sub HandleAlarm_Message2(ByVal AlarmString As String)
     Dim MsgBoxID As Integer
 
-    FormAlarm.SetNewAlarm(AlarmString)
+    AlarmWindows.SetNewAlarm(AlarmString)
 
     If InStr(AlarmString, ">9 A [FPGA_reset]", CompareMethod.Text) > 0 Then
 

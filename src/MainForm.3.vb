@@ -83,6 +83,112 @@ Partial Public Class MainForm
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Runs on the UI thread after each BackgroundWorker1 run and shows what the decoders stored:
+    ''' the queued messages, each input's tuner and program lists, the board's identity and counters.
+    ''' </summary>
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+
+        If e.Error IsNot Nothing Then
+            DisplayException(ModuleName, e.Error)
+        End If
+
+        'messages queued by the decoders, the parts of one ID in one message box
+        Dim MsgBoxID As Integer = MsgBoxQueueLang.GetFirstMsgBoxIDQueue()
+        While MsgBoxID > 0
+            Dim MsgParts As New List(Of String)
+            For i As Integer = 1 To MsgBoxQueueLang.GetQuantityMsgBoxIDQueue(MsgBoxID)
+                Dim MsgPart As MsgBoxQueueLang.MsgBoxLangElement = MsgBoxQueueLang.GetStrMsgBoxQueue(MsgBoxID)
+                Dim MsgText As String = Nothing
+                If MsgPart.ResxString Then
+                    MsgText = GlobalRM.GetString(MsgPart.StrMsg1)
+                End If
+                MsgParts.Add(If(MsgText, MsgPart.StrMsg1))
+            Next
+            MsgBox(String.Join(" ", MsgParts))
+            MsgBoxID = MsgBoxQueueLang.GetFirstMsgBoxIDQueue()
+        End While
+
+        Dim LockLabels() As Label = {LblInput1Lock, LblInput2Lock, LblInput3Lock, LblInput4Lock}
+        Dim LevelLabels() As Label = {LblSignalLevelInput1, LblSignalLevelInput2, LblSignalLevelInput3, LblSignalLevelInput4}
+        Dim QualityLabels() As Label = {LblSignalQualityInput1, LblSignalQualityInput2, LblSignalQualityInput3, LblSignalQualityInput4}
+        Dim AlarmLabels() As Label = {LblALARMInput1, LblALARMInput2, LblALARMInput3, LblALARMInput4}
+        Dim LevelBars() As ProgressBar = {PrgsBarTuner1Level, PrgsBarTuner2Level, PrgsBarTuner3Level, PrgsBarTuner4Level}
+        Dim QualityBars() As ProgressBar = {PrgsBarTuner1Quality, PrgsBarTuner2Quality, PrgsBarTuner3Quality, PrgsBarTuner4Quality}
+        Dim PrgLists() As ListBox = {ListBoxPrgsInput1, ListBoxPrgsInput2, ListBoxPrgsInput3, ListBoxPrgsInput4}
+        Dim ServiceLists() As ListBox = {ListBoxServiceInput1, ListBoxServiceInput2, ListBoxServiceInput3, ListBoxServiceInput4}
+        Dim LCNLists() As ListBox = {ListBoxLCN_Input1, ListBoxLCN_Input2, ListBoxLCN_Input3, ListBoxLCN_Input4}
+
+        For Input As Integer = 0 To TunerData.NumberOfInput - 1
+            Dim InputTuner As TunerData.Tuner = TunerData.InputTuner(Input)
+
+            If InputTuner.TSLocked Then
+                LockLabels(Input).Text = GlobalRM.GetString("strLblInputLocked")
+                ' The level is in dBm: -100 dBm and below is an empty bar.
+                LevelBars(Input).Value = Math.Max(LevelBars(Input).Minimum, Math.Min(LevelBars(Input).Maximum, 100 + InputTuner.PowerLevel))
+                QualityBars(Input).Value = Math.Max(QualityBars(Input).Minimum, Math.Min(QualityBars(Input).Maximum, CInt(InputTuner.CarrierToNoise_SNR)))
+                LevelLabels(Input).Text = GlobalRM.GetString("strLblInputLevel") & " " & InputTuner.PowerLevel & " dBm"
+                QualityLabels(Input).Text = GlobalRM.GetString("strLblInputQuality") & " " & InputTuner.CarrierToNoise_SNR & " dB"
+            Else
+                LockLabels(Input).Text = GlobalRM.GetString("strLblInputNoLocked")
+                LevelBars(Input).Value = LevelBars(Input).Minimum
+                QualityBars(Input).Value = QualityBars(Input).Minimum
+                LevelLabels(Input).Text = GlobalRM.GetString("strLblNoSignalInput")
+                QualityLabels(Input).Text = GlobalRM.GetString("strLblNoQualityInput")
+            End If
+            If StrComp(InputTuner.Signal, "DVBS") = 0 Then
+                AlarmLabels(Input).Text = GlobalRM.GetString(If(InputTuner.OLF Or InputTuner.OTF, "strLblLNBShort", "strLblLNBok"))
+            End If
+
+            ' A locked input with no program list yet: TimerPATdownload asks the board for it.
+            If InputTuner.TSLocked And ProgramData.ProgramsAvailableOnInputs(Input) = -1 Then
+                WaitingPATfromBaord(Input) = True
+                TimerPATdownload.Start()
+            End If
+
+            ' Row i of the three lists is ArrayProgramsData(Input, i).
+            Dim PrgsOnInput As Integer = ProgramData.GetProgramAvaliableOnInput(Input)
+            If ProgramData.ProgramsAvailableOnInputs(Input) = -1 And PrgLists(Input).Items.Count > 0 Then
+                PrgLists(Input).Items.Clear()
+                ServiceLists(Input).Items.Clear()
+                LCNLists(Input).Items.Clear()
+            ElseIf PrgsOnInput > 0 And PrgLists(Input).Items.Count <> PrgsOnInput Then
+                PrgLists(Input).Items.Clear()
+                ServiceLists(Input).Items.Clear()
+                LCNLists(Input).Items.Clear()
+                For i As Integer = 0 To PrgsOnInput - 1
+                    PrgLists(Input).Items.Add(ProgramData.ArrayProgramsData(Input, i).Service_Name)
+                    ServiceLists(Input).Items.Add(ProgramData.GetESType(Input, ProgramData.ArrayProgramsData(Input, i).ProgramNumber))
+                    LCNLists(Input).Items.Add(ProgramData.ArrayProgramsData(Input, i).LCNProgramOriginal)
+                Next
+                If InputTuner.CAM And Input <= 1 Then
+                    For Priority As Integer = 1 To 9
+                        Controls.Find("ChkBoxCAM" & (Input + 1) & Priority, True)(0).Enabled = True
+                    Next
+                    For i As Integer = 0 To PrgsOnInput - 1
+                        If ProgramData.ArrayProgramsData(Input, i).CAMDescrambleValue > 0 Then
+                            SetCAMFlagState(Input, ProgramData.ArrayProgramsData(Input, i).CAMDescrambleValue)
+                        End If
+                    Next
+                End If
+            End If
+        Next
+
+        If CmdSchedulerOnCOM.GetHowManyCmdsIntoQueue() = 0 And CmdSchedulerOnCOM.CanBeSendCmdsIntoQueue() Then
+            LblWAIT.Visible = False
+            ProgressBarWait.Visible = False
+            EnableButtonConfigTuner()
+        End If
+
+        Lbl_ArticoloCodice.Text = TunerData.GetBoardName()
+        LblMCUVersion.Text = TunerData.GetMCUFirmwareVer()
+        Lbl_EEPROMSize.Text = TunerData.GetEEPROMSize()
+        LblFPGAVersion.Text = ProgramData.GetBistreamVer()
+        LblTempDAC.Text = "Temp DAC " & MuxOutData.GetTemperaturaDAC() & " °C"
+        LblReTxCounter.Text = "ReTx " & gLabelCounterReTx
+
+    End Sub
 #End Region
 
 #Region "TUNER 1 CONFIGURATION"

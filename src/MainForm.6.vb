@@ -35,7 +35,7 @@ Partial Public Class MainForm
             Case 1
                 ArrayDacConfig(0).CodeRate = 23
             Case 2
-                ArrayDacConfig(0).CodeRate = 56
+                ArrayDacConfig(0).CodeRate = 34
             Case 3
                 ArrayDacConfig(0).CodeRate = 56
             Case 4
@@ -54,7 +54,7 @@ Partial Public Class MainForm
             Case 1
                 ArrayDacConfig(1).CodeRate = 23
             Case 2
-                ArrayDacConfig(1).CodeRate = 56
+                ArrayDacConfig(1).CodeRate = 34
             Case 3
                 ArrayDacConfig(1).CodeRate = 56
             Case 4
@@ -72,7 +72,7 @@ Partial Public Class MainForm
             Case 1
                 ArrayDacConfig(2).CodeRate = 23
             Case 2
-                ArrayDacConfig(2).CodeRate = 56
+                ArrayDacConfig(2).CodeRate = 34
             Case 3
                 ArrayDacConfig(2).CodeRate = 56
             Case 4
@@ -90,7 +90,7 @@ Partial Public Class MainForm
             Case 1
                 ArrayDacConfig(3).CodeRate = 23
             Case 2
-                ArrayDacConfig(3).CodeRate = 56
+                ArrayDacConfig(3).CodeRate = 34
             Case 3
                 ArrayDacConfig(3).CodeRate = 56
             Case 4

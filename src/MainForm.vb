@@ -109,6 +109,10 @@ Partial Public Class MainForm
     ''' </summary>
     Private Const MaxSymbolRate As Integer = 45000
     Private Const MinSymbolRate As Integer = 1000
+    ''' <summary>
+    ''' Ends every command sent to the board.
+    ''' </summary>
+    Private Const CR As String = vbCr
 
     ''' <summary>
     ''' This is a Friend reference to a MainForm. It is Nothing until assigned, so callers must
