@@ -36,7 +36,10 @@ Public Class BoardJobTests
                     ConnectToBoard(form)
                     form.TxtBoxFreqInTun1.Text = "1200"
                     form.TxtBoxSymbRTun1.Text = "22000"
+                    form.CmbBoxTun1LNBPower.SelectedItem = "ON"
                     form.CmbBoxTun1Polarity.SelectedItem = "HOR"
+                    form.CmbBoxTun1Tone.SelectedItem = "LOW"
+                    form.CmbBoxTun1SAT.SelectedItem = "DSQOFF"
                     form.BtnConfigTuner1.PerformClick()
                     WaitForBoardLine("<< >1 L 1 ON HOR LOW DSQOFF #")
                     WaitForBoardLine("<< >1 T 1 1200000 22000000 #")
