@@ -74,7 +74,7 @@ Public Module ProgramHarness
                                       login.ButtonLogin.PerformClick()
                                   End Sub)
         Dim form As MainForm = COMPortTerminal.My.MyProject.Forms.MainForm
-        Diag = Function() " status=" & form.rtbStatus.Text & " cmds=" & CmdSchedulerOnCOM.GetHowManyCmdsIntoQueue() & " canSend=" & CmdSchedulerOnCOM.CanBeSendCmdsIntoQueue() & " busy=" & form.BackgroundWorker1.IsBusy & " timer=" & form.TimerFormUpdate.Enabled & " open=" & form.UserPort1.SelectedPort.IsOpen & " " & form.UserPort1.SelectedPort.PortName & " log=" & BoardLog().Length
+        Diag = Function() " status=" & form.rtbStatus.Text & " cmds=" & CmdSchedulerOnCOM.GetHowManyCmdsIntoQueue() & " canSend=" & CmdSchedulerOnCOM.CanBeSendCmdsIntoQueue() & " busy=" & form.BackgroundWorker1.IsBusy & " timer=" & form.TimerFormUpdate.Enabled & " open=" & form.UserPort1.SelectedPort.IsOpen & " " & form.UserPort1.SelectedPort.PortName & " log=" & BoardLog().Length & form.rtbMonitor.Text.Replace(vbCr, "<CR>").Replace(vbLf, "<LF>")
         form.Show()
         WaitUntil(Function() form.Visible, "the main window")
         If openPort Then
@@ -87,6 +87,22 @@ Public Module ProgramHarness
     Public Sub ConnectToBoard(ByVal form As MainForm)
         form.BtnConnectToBoard.PerformClick()
         WaitUntil(Function() TunerData.NumberOfInput > 0 And Not form.LblWAIT.Visible, "the connect sequence")
+    End Sub
+
+    ''' <summary>
+    ''' Configures DVB-S tuner 1 as a user does and waits until the board has answered.
+    ''' </summary>
+    Public Sub ConfigureTuner1(ByVal form As MainForm, ByVal frequency As String)
+        form.TxtBoxFreqInTun1.Text = frequency
+        form.CmbBoxTun1LNBPower.SelectedItem = "ON"
+        form.CmbBoxTun1Polarity.SelectedItem = "HOR"
+        form.CmbBoxTun1Tone.SelectedItem = "LOW"
+        form.CmbBoxTun1SAT.SelectedItem = "DSQOFF"
+        form.BtnConfigTuner1.PerformClick()
+    End Sub
+
+    Public Sub WaitForProgramList(ByVal form As MainForm, ByVal count As Integer)
+        WaitUntil(Function() form.ListBoxPrgsInput1.Items.Count = count And form.BtnConfigTuner1.Enabled, "the program list of input 1")
     End Sub
 
     ''' <summary>

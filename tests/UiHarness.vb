@@ -9,7 +9,7 @@ Public Module UiHarness
     Private ReadOnly Work As New BlockingCollection(Of Action)
     Private UiThread As Thread
     Private DialogTimer As System.Windows.Forms.Timer
-    Private ReadOnly Answers As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private ReadOnly Answers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Public ReadOnly Messages As New List(Of String)
     Public Diag As Func(Of String) = Function() ""
 
@@ -51,7 +51,20 @@ Public Module UiHarness
     ''' Answers the next dialog of type T that shows.
     ''' </summary>
     Public Sub Answer(Of T As Form)(ByVal act As Action(Of T))
-        Answers.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) act(DirectCast(f, T))))
+        Answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) act(DirectCast(f, T))))
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next showing of a file dialog with the given file name, as a user types it.
+    ''' </summary>
+    Public Sub AnswerFileDialog(ByVal dialog As FileDialog, ByVal fileName As String)
+        Dim field = Function(name As String) GetType(FileDialog).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
+        Answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(f) f Is field("form"),
+            Sub(f)
+                CType(field("fileNameComboBox"), ComboBox).Text = fileName
+                CType(field("openSaveButton"), Button).PerformClick()
+            End Sub))
     End Sub
 
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
@@ -63,7 +76,7 @@ Public Module UiHarness
                 open.Close()
                 Continue For
             End If
-            Dim index As Integer = Answers.FindIndex(Function(a) a.Key Is open.GetType())
+            Dim index As Integer = Answers.FindIndex(Function(a) a.Key(open))
             If index >= 0 Then
                 Dim act As Action(Of Form) = Answers(index).Value
                 Answers.RemoveAt(index)
