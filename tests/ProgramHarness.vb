@@ -53,7 +53,7 @@ Public Module ProgramHarness
     End Function
 
     Public Sub WaitForBoardLine(ByVal line As String)
-        WaitUntil(Function() BoardLog().Contains(line), "the stand-in to log " & line & " in " & String.Join(" | ", BoardLog()) & If(Board Is Nothing, " (no board)", If(Board.HasExited, " (board exited)", "")))
+        WaitUntil(Function() BoardLog().Contains(line), "the stand-in to log " & line)
     End Sub
 
     ''' <summary>
@@ -66,6 +66,7 @@ Public Module ProgramHarness
             MuxOutData.SetEmptyMuxOut(output)
         Next
         Settings.Default.ComPort = BoardPort
+        Settings.Default.BitRate = 115200
         Settings.Default.OpenComPortOnStartup = False
         Answer(Of StartLoginForm)(Sub(login)
                                       login.CmbBoxLang.SelectedIndex = language
@@ -74,7 +75,7 @@ Public Module ProgramHarness
                                       login.ButtonLogin.PerformClick()
                                   End Sub)
         Dim form As MainForm = COMPortTerminal.My.MyProject.Forms.MainForm
-        Diag = Function() " status=" & form.rtbStatus.Text & " cmds=" & CmdSchedulerOnCOM.GetHowManyCmdsIntoQueue() & " canSend=" & CmdSchedulerOnCOM.CanBeSendCmdsIntoQueue() & " busy=" & form.BackgroundWorker1.IsBusy & " timer=" & form.TimerFormUpdate.Enabled & " open=" & form.UserPort1.SelectedPort.IsOpen & " " & form.UserPort1.SelectedPort.PortName & " log=" & BoardLog().Length & form.rtbMonitor.Text.Replace(vbCr, "<CR>").Replace(vbLf, "<LF>")
+        Diag = Function() " Status: " & form.rtbStatus.Text & " Board: " & String.Join(" | ", BoardLog())
         form.Show()
         WaitUntil(Function() form.Visible, "the main window")
         If openPort Then

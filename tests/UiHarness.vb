@@ -80,7 +80,9 @@ Public Module UiHarness
             If index >= 0 Then
                 Dim act As Action(Of Form) = Answers(index).Value
                 Answers.RemoveAt(index)
-                act(open)
+                ' Run after this tick returns, so the timer keeps ticking in any dialog the answer opens.
+                Dim answered As Form = open
+                answered.BeginInvoke(New Action(Sub() act(answered)))
             End If
         Next
     End Sub

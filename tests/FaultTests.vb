@@ -1,0 +1,67 @@
+Imports System.IO
+Imports COMPortTerminal
+
+''' <summary>
+''' Alarms reach the alarm window, a pulled cable is noticed, code rate 3/4 is sent as 34.
+''' </summary>
+Public Class FaultTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RunOnUi(AddressOf CloseProgram)
+    End Sub
+
+    <Fact>
+    Public Sub FpgaResetAlarmShowsInTheAlarmWindowAndIsSaved()
+        RunOnUi(Sub()
+                    StartBoard()
+                    Dim form As MainForm = StartProgram()
+                    form.BtnFPGAReset.PerformClick()
+                    WaitForBoardLine(">> >9 A [FPGA_reset] ACK#")
+                    WaitUntil(Function() form.AlarmWindows.ListBoxAlarm IsNot Nothing And CmdSchedulerOnCOM.CanBeSendCmdsIntoQueue(), "the reply")
+
+                    Dim saved As String = Path.GetTempFileName()
+                    File.Delete(saved)
+                    Dim shown As New List(Of String)
+                    Answer(Of FormAlarm)(Sub(window)
+                                             window.BtnShowListAlarm.PerformClick()
+                                             shown.AddRange(window.ListBoxAlarm.Items.Cast(Of String)())
+                                             AnswerFileDialog(window.SaveFileDialogEvents, saved)
+                                             window.BtnSaveAlarm.PerformClick()
+                                             window.BtnAlarmOK.PerformClick()
+                                         End Sub)
+                    form.BtnEventAlarm.PerformClick()
+                    Assert.Single(shown)
+                    Assert.StartsWith("0=>9 A [FPGA_reset] ACK#", shown(0))
+                    Assert.Contains("0=>9 A [FPGA_reset] ACK#", File.ReadAllText(saved))
+                    File.Delete(saved)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub APulledCableClosesThePort()
+        RunOnUi(Sub()
+                    StartBoard()
+                    Dim form As MainForm = StartProgram()
+                    StopBoard()
+                    WaitUntil(Function() form.IsDisposed, "the program to notice")
+                    Assert.False(form.UserPort1.SelectedPort.IsOpen)
+                    Assert.Contains("E' stato rimosso il cavo USB senza chiudere l'applicazione", Messages)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CodeRateThreeQuartersIsSentAs34()
+        RunOnUi(Sub()
+                    StartBoard()
+                    Dim form As MainForm = StartProgram()
+                    ConnectToBoard(form)
+                    form.TabCtrlOutMux.SelectedIndex = 4
+                    form.CmbBoxFreqOutCh1.SelectedItem = "CH 21 474000"
+                    form.CmbBoxCROut1.SelectedIndex = 2
+                    Assert.Equal("MaxDataRate=29Mbit/s", form.LblmaxDataRateOut1.Text)
+                    form.BtnConfigDACDVBT.PerformClick()
+                    WaitForBoardLine("<< >3 M 1 0 64 34 32 #")
+                End Sub)
+    End Sub
+End Class
