@@ -14,7 +14,7 @@ Public Class PortSettingsDialog
     ''' </summary>
     Friend oldPortName As String
     ''' <summary>
-    ''' True once the user has changed a value in the dialog.
+    ''' True once a value has changed since the last SavePortParameters.
     ''' </summary>
     Friend ParameterChanged As Boolean
 
@@ -55,8 +55,8 @@ Public Class PortSettingsDialog
         ParameterChanged = False
     End Sub
 
-    Private Sub Parameter_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) _
-        Handles cmbPort.SelectionChangeCommitted, cmbBitRate.SelectionChangeCommitted, cmbHandshaking.SelectionChangeCommitted
+    Private Sub Parameter_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) _
+        Handles cmbPort.SelectedIndexChanged, cmbBitRate.SelectedIndexChanged, cmbHandshaking.SelectedIndexChanged
         ParameterChanged = True
     End Sub
 

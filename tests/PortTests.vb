@@ -34,9 +34,7 @@ Public Class PortTests
                     Process.Start("ln", "-s /dev/null /dev/ttyUSB1").WaitForExit()
                     Dim form As MainForm = StartProgram()
                     Answer(Of PortSettingsDialog)(Sub(dialog)
-                                                      Dim commit = GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                                       dialog.cmbPort.SelectedItem = "/dev/ttyUSB1"
-                                                      commit.Invoke(dialog.cmbPort, {EventArgs.Empty})
                                                       dialog.cmbBitRate.SelectedItem = 9600
                                                       dialog.btnOK.PerformClick()
                                                   End Sub)
