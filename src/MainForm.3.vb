@@ -149,11 +149,9 @@ Partial Public Class MainForm
 
             ' Row i of the three lists is ArrayProgramsData(Input, i).
             Dim PrgsOnInput As Integer = ProgramData.GetProgramAvaliableOnInput(Input)
-            If ProgramData.ProgramsAvailableOnInputs(Input) = -1 And PrgLists(Input).Items.Count > 0 Then
-                PrgLists(Input).Items.Clear()
-                ServiceLists(Input).Items.Clear()
-                LCNLists(Input).Items.Clear()
-            ElseIf PrgsOnInput > 0 And PrgLists(Input).Items.Count <> PrgsOnInput Then
+            ' An emptied table (a new tuner configuration) empties the lists.
+            If (ProgramData.ProgramsAvailableOnInputs(Input) = -1 And PrgLists(Input).Items.Count > 0) Or
+                (PrgsOnInput > 0 And PrgLists(Input).Items.Count <> PrgsOnInput) Then
                 PrgLists(Input).Items.Clear()
                 ServiceLists(Input).Items.Clear()
                 LCNLists(Input).Items.Clear()
@@ -162,7 +160,7 @@ Partial Public Class MainForm
                     ServiceLists(Input).Items.Add(ProgramData.GetESType(Input, ProgramData.ArrayProgramsData(Input, i).ProgramNumber))
                     LCNLists(Input).Items.Add(ProgramData.ArrayProgramsData(Input, i).LCNProgramOriginal)
                 Next
-                If InputTuner.CAM And Input <= 1 Then
+                If InputTuner.CAM And Input <= 1 And PrgsOnInput > 0 Then
                     For Priority As Integer = 1 To 9
                         Controls.Find("ChkBoxCAM" & (Input + 1) & Priority, True)(0).Enabled = True
                     Next
