@@ -18,7 +18,8 @@ Public Class FaultTests
                     Dim form As MainForm = StartProgram()
                     form.BtnFPGAReset.PerformClick()
                     WaitForBoardLine(">> >9 A [FPGA_reset] ACK#")
-                    WaitUntil(Function() form.AlarmWindows.ListBoxAlarm IsNot Nothing And CmdSchedulerOnCOM.CanBeSendCmdsIntoQueue(), "the reply")
+                    ' The program queues its reset message right after storing the alarm.
+                    WaitUntil(Function() MsgBoxQueueLang.ArrayMsgQueue.Any(Function(m) m.StrMsg1 = "strMsgReconfig1"), "the alarm to be stored")
 
                     Dim saved As String = Path.GetTempFileName()
                     File.Delete(saved)
