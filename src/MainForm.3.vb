@@ -244,10 +244,10 @@ Partial Public Class MainForm
                 ' leaves the previous tuner data and program list in place.
                 If FreqCorrect And SRCorrect Then
 
-                    LocalLNBPwr = CmbBoxTun1LNBPower.GetItemText(CmbBoxTun1LNBPower.SelectedItem)
-                    LocalPolarity = CmbBoxTun1Polarity.GetItemText(CmbBoxTun1Polarity.SelectedItem)
-                    LocalTone = CmbBoxTun1Tone.GetItemText(CmbBoxTun1Tone.SelectedItem)
-                    LocalSAT = CmbBoxTun1SAT.GetItemText(CmbBoxTun1SAT.SelectedItem)
+                    LocalLNBPwr = CStr(CmbBoxTun1LNBPower.SelectedItem)
+                    LocalPolarity = CStr(CmbBoxTun1Polarity.SelectedItem)
+                    LocalTone = CStr(CmbBoxTun1Tone.SelectedItem)
+                    LocalSAT = CStr(CmbBoxTun1SAT.SelectedItem)
 
                     'reset old tuner data configuration
                     TunerData.SetEmptyTunerData(0)
@@ -284,7 +284,7 @@ Partial Public Class MainForm
                 ' The DVB-T branch reads neither text box and does no range check. It sends the
                 ' stored FreqInTuner1 and BandwidthTuner1 unscaled, and IfEverythingCorrect stays
                 ' True.
-                LocalLNBPwr = CmbBoxTun1TelePower.GetItemText(CmbBoxTun1TelePower.SelectedItem)
+                LocalLNBPwr = CStr(CmbBoxTun1TelePower.SelectedItem)
 
                 'reset tuner data configuration
                 TunerData.SetEmptyTunerData(0)
@@ -419,10 +419,10 @@ Partial Public Class MainForm
                 ' The reset and both commands need both values valid.
                 If FreqCorrect And SRCorrect Then
 
-                    LocalLNBPwr = CmbBoxTun2LNBPower.GetItemText(CmbBoxTun2LNBPower.SelectedItem)
-                    LocalPolarity = CmbBoxTun2Polarity.GetItemText(CmbBoxTun2Polarity.SelectedItem)
-                    LocalTone = CmbBoxTun2Tone.GetItemText(CmbBoxTun2Tone.SelectedItem)
-                    LocalSAT = CmbBoxTun2SAT.GetItemText(CmbBoxTun2SAT.SelectedItem)
+                    LocalLNBPwr = CStr(CmbBoxTun2LNBPower.SelectedItem)
+                    LocalPolarity = CStr(CmbBoxTun2Polarity.SelectedItem)
+                    LocalTone = CStr(CmbBoxTun2Tone.SelectedItem)
+                    LocalSAT = CStr(CmbBoxTun2SAT.SelectedItem)
 
                     'reset tuner data configuration
                     TunerData.SetEmptyTunerData(1)
@@ -451,7 +451,7 @@ Partial Public Class MainForm
 
             ElseIf StrComp(TunerData.InputTuner(1).Signal, "DVBT") = 0 Then
                 ' No validation here. The stored frequency and bandwidth are sent unscaled.
-                LocalLNBPwr = CmbBoxTun2TelePower.GetItemText(CmbBoxTun2TelePower.SelectedItem)
+                LocalLNBPwr = CStr(CmbBoxTun2TelePower.SelectedItem)
 
                 'reset tuner data configuration
                 TunerData.SetEmptyTunerData(1)
@@ -582,10 +582,10 @@ Partial Public Class MainForm
                 ' Stored data is only reset once both values are valid.
                 If FreqCorrect And SRCorrect Then
 
-                    LocalLNBPwr = CmbBoxTun3LNBPower.GetItemText(CmbBoxTun3LNBPower.SelectedItem)
-                    LocalPolarity = CmbBoxTun3Polarity.GetItemText(CmbBoxTun3Polarity.SelectedItem)
-                    LocalTone = CmbBoxTun3Tone.GetItemText(CmbBoxTun3Tone.SelectedItem)
-                    LocalSAT = CmbBoxTun3SAT.GetItemText(CmbBoxTun3SAT.SelectedItem)
+                    LocalLNBPwr = CStr(CmbBoxTun3LNBPower.SelectedItem)
+                    LocalPolarity = CStr(CmbBoxTun3Polarity.SelectedItem)
+                    LocalTone = CStr(CmbBoxTun3Tone.SelectedItem)
+                    LocalSAT = CStr(CmbBoxTun3SAT.SelectedItem)
 
                     'reset tuner data configuration
                     TunerData.SetEmptyTunerData(2)
@@ -617,7 +617,7 @@ Partial Public Class MainForm
             ElseIf StrComp(TunerData.InputTuner(2).Signal, "DVBT") = 0 Then
                 ' Sends the stored frequency and bandwidth without reading or checking the text
                 ' boxes.
-                LocalLNBPwr = CmbBoxTun3TelePower.GetItemText(CmbBoxTun3TelePower.SelectedItem)
+                LocalLNBPwr = CStr(CmbBoxTun3TelePower.SelectedItem)
 
                 'reset tuner data configuration
                 TunerData.SetEmptyTunerData(2)

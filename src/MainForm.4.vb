@@ -53,10 +53,10 @@ Partial Public Class MainForm
 
                 ' Nothing is cleared or queued unless both values passed.
                 If FreqInRange = True And SRvalid = True Then
-                    Power = CmbBoxTun4LNBPower.GetItemText(CmbBoxTun4LNBPower.SelectedItem)  ' configurazione result pannel
-                    Polarization = CmbBoxTun4Polarity.GetItemText(CmbBoxTun4Polarity.SelectedItem)
-                    Tone = CmbBoxTun4Tone.GetItemText(CmbBoxTun4Tone.SelectedItem)
-                    SAT = CmbBoxTun4SAT.GetItemText(CmbBoxTun4SAT.SelectedItem)
+                    Power = CStr(CmbBoxTun4LNBPower.SelectedItem)  ' configurazione result pannel
+                    Polarization = CStr(CmbBoxTun4Polarity.SelectedItem)
+                    Tone = CStr(CmbBoxTun4Tone.SelectedItem)
+                    SAT = CStr(CmbBoxTun4SAT.SelectedItem)
 
                     ' Stored tuner and programme data for input 4 are cleared before the new
                     ' settings are queued.
@@ -87,7 +87,7 @@ Partial Public Class MainForm
                 End If
 
             ElseIf StrComp(TunerData.InputTuner(3).Signal, "DVBT") = 0 Then ' configurazione DVBT
-                Power = CmbBoxTun4TelePower.GetItemText(CmbBoxTun4TelePower.SelectedItem)
+                Power = CStr(CmbBoxTun4TelePower.SelectedItem)
 
                 TunerData.SetEmptyTunerData(3)
                 Call ProgramData.SetEmptyProgramStructure(3)

@@ -2,7 +2,8 @@ Imports System.IO
 Imports COMPortTerminal
 
 ''' <summary>
-''' Alarms reach the alarm window, a pulled cable is noticed, code rate 3/4 is sent as 34.
+''' Alarms reach the alarm window, a pulled cable is noticed, an unchosen tuner list is sent empty,
+''' code rate 3/4 is sent as 34.
 ''' </summary>
 Public Class FaultTests
     Implements IDisposable
@@ -48,6 +49,26 @@ Public Class FaultTests
                     WaitUntil(Function() form.IsDisposed, "the program to notice")
                     Assert.False(form.UserPort1.SelectedPort.IsOpen)
                     Assert.Contains("E' stato rimosso il cavo USB senza chiudere l'applicazione", Messages)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConfigureTunerWithAListLeftUnchosenSendsAnEmptyFieldAndGoesOn()
+        RunOnUi(Sub()
+                    StartBoard()
+                    Dim form As MainForm = StartProgram()
+                    ConnectToBoard(form)
+                    form.TxtBoxFreqInTun1.Text = "1000"
+                    form.CmbBoxTun1Polarity.SelectedItem = "HOR"
+                    form.CmbBoxTun1Tone.SelectedItem = "HIGH"
+                    form.CmbBoxTun1SAT.SelectedItem = "DSQOFF"
+                    form.BtnConfigTuner1.PerformClick()
+                    WaitForBoardLine("<< >1 L 1  HOR HIGH DSQOFF #")
+                    WaitForBoardLine(">> >1 L Decode Error menu ACK#")
+                    WaitUntil(Function() form.BtnConfigTuner1.Enabled, "the config button")
+                    ConfigureTuner1(form, "1200")
+                    WaitForBoardLine("<< >1 L 1 ON HOR LOW DSQOFF #")
+                    Assert.False(form.IsDisposed)
                 End Sub)
     End Sub
 
