@@ -34,13 +34,8 @@ Public Class BoardJobTests
                     StartBoard()
                     Dim form As MainForm = StartProgram()
                     ConnectToBoard(form)
-                    form.TxtBoxFreqInTun1.Text = "1200"
                     form.TxtBoxSymbRTun1.Text = "22000"
-                    form.CmbBoxTun1LNBPower.SelectedItem = "ON"
-                    form.CmbBoxTun1Polarity.SelectedItem = "HOR"
-                    form.CmbBoxTun1Tone.SelectedItem = "LOW"
-                    form.CmbBoxTun1SAT.SelectedItem = "DSQOFF"
-                    form.BtnConfigTuner1.PerformClick()
+                    ConfigureTuner1(form, "1200")
                     WaitForBoardLine("<< >1 L 1 ON HOR LOW DSQOFF #")
                     WaitForBoardLine("<< >1 T 1 1200000 22000000 #")
                     WaitUntil(Function() TunerData.InputTuner(0).Frequency = 1200 And TunerData.InputTuner(0).SymbolRate = 22000, "the board to report the tuning")
