@@ -154,7 +154,7 @@ Module CmdSchedulerOnCOM
             End Select
             'Take the first 4 chars identifing the same command sent
             ReplyCmdSync = Command.Substring(0, 4)
-            CodaCmdSync = ArrayCodaComandi(SameCmdSent).Substring(0, 4)
+            CodaCmdSync = Left(ArrayCodaComandi(SameCmdSent), 4)
             'Compare them
             If StrComp(ReplyCmdSync, CodaCmdSync, CompareMethod.Text) = 0 Then
                 'OK reply is in sync with the cmd sent. We do NOT have a TIMEOUT. All is OK
@@ -163,7 +163,7 @@ Module CmdSchedulerOnCOM
                 'This is a missing reply or timeout or lost frame
                 'We have to have the pointer to the oldest command sent. Evaluate if is a timeout
                 'Take the first 4 chars identifing the same command sent
-                OldCodaCmdSync = ArrayCodaComandi(SearchCmdSent).Substring(0, 4)
+                OldCodaCmdSync = Left(ArrayCodaComandi(SearchCmdSent), 4)
                 If StrComp(ReplyCmdSync, OldCodaCmdSync, CompareMethod.Text) = 0 Then
                     'The same command fame in reply! This is a Timeout: write error on MsgBox and set ResOverflow=True
                     'discharging the reply and not call the Exec cmd function
@@ -183,7 +183,7 @@ Module CmdSchedulerOnCOM
 			'If reply from device is waiting to be consumed, put the new one in, pushing the old
 			If Not ResOverflow Then
 				ArrayCodaRisposte(FreePointerRispostaFIFO) = Command
-				If FreePointerRispostaFIFO = MaxCommands And RisposteInCoda < MaxCommands Then
+				If FreePointerRispostaFIFO = MaxCommands Then
 					FreePointerRispostaFIFO = 0
 				Else
 					FreePointerRispostaFIFO = FreePointerRispostaFIFO + 1

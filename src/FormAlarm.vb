@@ -110,16 +110,14 @@ Public Class FormAlarm
         Dim str As String
 
         Me.SaveFileDialogEvents.Filter = "text files (*.txt)|*.txt" 'Select only file text type
-        Me.SaveFileDialogEvents.ShowDialog() 'Show the dialog
-
-        If Me.SaveFileDialogEvents.FileName <> "" Then 'Save File name if selected
+        If Me.SaveFileDialogEvents.ShowDialog() = DialogResult.OK And Me.SaveFileDialogEvents.FileName <> "" Then 'Save File name if selected
 
             Try
                 FileOpen(1, Me.SaveFileDialogEvents.FileName, OpenMode.Output)
 
                 str = "Elenco allarmi \ eventi sul TRSM serie 8800"
                 PrintLine(1, str)
-                For i = 0 To Math.Min(gAlarmCounter, MaxEvent)
+                For i = 0 To Math.Min(gAlarmCounter, MaxEvent) - 1
                     PrintLine(1, gAlarmArrayString(i))
                 Next
                 FileClose(1)

@@ -16,7 +16,8 @@ Public Class IFCalculator
         ' Cleared first so a failed or abandoned calculation makes GetIFFrequency return -1.
         DatoPronto = False
         Dim OL As Integer
-        Dim RFreq As Integer = CType(MskTxtBoxRFreq.Text, Integer)
+        Dim RFreq As Integer
+        Integer.TryParse(MskTxtBoxRFreq.Text, RFreq)
         If (ComboBoxOL.SelectedIndex = 0) Then
             ' Below 11700 the lower oscillator value applies, otherwise the higher one.
             If RFreq < 11700 Then

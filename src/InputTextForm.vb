@@ -8,7 +8,7 @@ Public Class InputTextForm
     ''' </summary>
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
         Dim LocalVarInt As Integer
-        LocalVarInt = CType(MskTxtBoxInput.Text, Integer)
+        If Not Integer.TryParse(MskTxtBoxInput.Text, LocalVarInt) Then Exit Sub
         GlobalVariableITF = LocalVarInt
         'chiude il form
         Me.Close()

@@ -42,6 +42,7 @@ Module MuxOutData
             ArrayMuxOutData(Output, i).Source = 0
             ArrayMuxOutData(Output, i).LCNProgramNew = 0
         Next
+        OutFreePointers(Output) = 0
     End Sub
     ''' <summary>
     ''' Bandwidth and attenuation are left unchanged here. They come only from D and A replies.

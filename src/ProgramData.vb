@@ -503,7 +503,7 @@ Module ProgramData
                 SetMsgBoxQueue("strMsgOutPcksLost1", IdxPrg, True)
                 SetMsgBoxQueue("(" & CStr(PcksLost) & ")!", IdxPrg, False)
                 SetMsgBoxQueue("strMsgOutPcksLost2", IdxPrg, True)
-                SetMsgBoxQueue(CStr(DestSWAnswer), IdxPrg, True)
+                SetMsgBoxQueue(CStr(DestSWAnswer), IdxPrg, False)
             End If
             'braodcast Output fifo overflow for services over Dest (DestSW)
         End If

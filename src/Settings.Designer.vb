@@ -89,6 +89,15 @@ Friend NotInheritable Class Settings
             Me("OpenComPortOnStartup") = value
         End Set
     End Property
+    
+    <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("l05w1")>  _
+    Public ReadOnly Property ServicePassword() As String
+        Get
+            Return CType(Me("ServicePassword"),String)
+        End Get
+    End Property
 End Class
 
 Namespace My

@@ -40,7 +40,7 @@ Public Class StartLoginForm
             LoginSuccess = True
             Me.Close()
         Else
-            If String.Compare(TextBoxPWD.Text, "l05w1") = 0 Then
+            If String.Compare(TextBoxPWD.Text, My.Settings.ServicePassword) = 0 Then
                 LoginSuccess = True
                 ServiceAccess = True
                 Me.Close()

@@ -57,6 +57,11 @@ Public Class BoardJobTests
         RunOnUi(Sub()
                     StartBoard()
                     Dim form As MainForm = StartProgram()
+                    ' A reply to a typed command, with no queued command before it, is reported as out of step.
+                    form.rtbMonitor.AppendText(">5 Q #")
+                    WaitForBoardLine(">> >5 Q N2 Tuner DVBS CAM ACK#")
+                    WaitUntil(Function() MsgBoxQueueLang.ArrayMsgQueue.Any(Function(m) m.StrMsg1 = "strMsgCmdSyncErr") _
+                                  Or Messages.Any(Function(m) m.StartsWith(form.GlobalRM.GetString("strMsgCmdSyncErr"))), "the out-of-step notice")
                     ConnectToBoard(form)
                     form.rtbMonitor.AppendText(">5 V 1")
                     form.rtbMonitor.AppendText(" #")

@@ -30,13 +30,18 @@ Public Class FaultTests
                                              shown.AddRange(window.ListBoxAlarm.Items.Cast(Of String)())
                                              AnswerFileDialog(window.SaveFileDialogEvents, saved)
                                              window.BtnSaveAlarm.PerformClick()
+                                             shown.Add(File.ReadAllText(saved))
+                                             File.Delete(saved)
+                                             AnswerFileDialog(window.SaveFileDialogEvents, Nothing)
+                                             window.BtnSaveAlarm.PerformClick()
                                              window.BtnAlarmOK.PerformClick()
                                          End Sub)
                     form.BtnEventAlarm.PerformClick()
-                    Assert.Single(shown)
+                    Assert.Equal(2, shown.Count)
                     Assert.StartsWith("0=>9 A [FPGA_reset] ACK#", shown(0))
-                    Assert.Contains("0=>9 A [FPGA_reset] ACK#", File.ReadAllText(saved))
-                    File.Delete(saved)
+                    Assert.Contains("0=>9 A [FPGA_reset] ACK#", shown(1))
+                    ' A cancelled save writes nothing.
+                    Assert.False(File.Exists(saved))
                 End Sub)
     End Sub
 

@@ -64,6 +64,8 @@ Public Class FormRefreshTests
                     WaitForBoardLine("<< >2 M 1 1 #")
 
                     Answer(Of InputTextForm)(Sub(dialog)
+                                                 dialog.MskTxtBoxInput.Text = ""
+                                                 dialog.ButtonOK.PerformClick()
                                                  dialog.MskTxtBoxInput.Text = "42"
                                                  dialog.ButtonOK.PerformClick()
                                              End Sub)
@@ -79,6 +81,10 @@ Public Class FormRefreshTests
                     WaitUntil(Function() Not form.LblWAIT.Visible, "the queue")
                     form.rtbMonitor.AppendText(">2 P 1 0 #")
                     WaitForBoardLine(">> >2 P Idx=0 PrgN=101 Src=1 Dest=00 StrType=2 Bw=3000 LCN=42 Scramble=0 ACK#")
+
+                    MuxOutData.AddProgramToOut(101, "News One", 0, 0, 42)
+                    MuxOutData.SetEmptyMuxOut(0)
+                    Assert.Equal(0, MuxOutData.HowManyOutPrgsPresent(0))
                 End Sub)
     End Sub
 

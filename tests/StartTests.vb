@@ -28,12 +28,14 @@ Public Class StartTests
         RunOnUi(Sub()
                     Dim form As MainForm = StartProgram(openPort:=False)
                     Answer(Of IFCalculator)(Sub(calc)
+                                                calc.BtnCalcolaIF.PerformClick()
                                                 calc.MskTxtBoxRFreq.Text = "11000"
                                                 calc.BtnCalcolaIF.PerformClick()
                                                 calc.ButtonOK.PerformClick()
                                             End Sub)
                     form.BtnCalcolaIF1.PerformClick()
                     Assert.Equal("1250", form.TxtBoxFreqInTun1.Text)
+                    Assert.Equal({form.GlobalRM.GetString("strMsgIFWrong")}, Messages)
                 End Sub)
     End Sub
 End Class

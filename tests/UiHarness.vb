@@ -55,13 +55,18 @@ Public Module UiHarness
     End Sub
 
     ''' <summary>
-    ''' Answers the next showing of a file dialog with the given file name, as a user types it.
+    ''' Answers the next showing of a file dialog with the given file name, as a user types it, or
+    ''' cancels it when the name is Nothing.
     ''' </summary>
     Public Sub AnswerFileDialog(ByVal dialog As FileDialog, ByVal fileName As String)
         Dim field = Function(name As String) GetType(FileDialog).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
         Answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
             Function(f) f Is field("form"),
             Sub(f)
+                If fileName Is Nothing Then
+                    CType(field("cancelButton"), Button).PerformClick()
+                    Return
+                End If
                 CType(field("fileNameComboBox"), ComboBox).Text = fileName
                 CType(field("openSaveButton"), Button).PerformClick()
             End Sub))
