@@ -347,11 +347,13 @@ Private Sub TrimTextBoxContents()
     tempTextBox.Rtf = rtbMonitor.SelectedRtf
     rtbMonitor.Clear()
 
-    'Load trimmed text.
+    'Load trimmed text. The kept text is not new user input, so ProcessTextboxInput must not send it.
+    userInputIndex = maximumTextBoxLength
     rtbMonitor.Rtf = tempTextBox.Rtf
+    userInputIndex = rtbMonitor.Text.Length
 
     'Release temporary resources.
-    tempTextBox = Nothing
+    tempTextBox.Dispose()
 
     'Scroll to the end of the textbox.
     rtbMonitor.SelectionStart = rtbMonitor.TextLength
@@ -687,6 +689,8 @@ Private Sub ButtonExit_Click(ByVal sender As System.Object, ByVal e As System.Ev
         UserPort1.CloseComPort(UserPort1.SelectedPort)
 
     End If
+    ' End skips FormClosing, so the preferences are saved here.
+    Call SavePreferences()
 
     End
 
@@ -893,7 +897,7 @@ Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.Compon
     ' both due time and period. gRetransmitCmdTimeout stays True until a non-alarm reply clears
     ' it.
     If CmdSchedulerOnCOM.CanBeSendCmdsIntoQueue() Then
-        LblWAIT.Enabled = True
+        BeginInvoke(New MethodInvoker(Sub() LblWAIT.Enabled = True))
         PartOfReply = CmdSchedulerOnCOM.GetCommandFromQueue()
 
         If PartOfReply.Length > 0 Then

@@ -213,7 +213,7 @@ Partial Public Class MainForm
             If StrComp(TunerData.InputTuner(0).Signal, "DVBS") = 0 Then ' build the right command for a DVB-S card
 
                 'check if data on form are correct
-                If CInt(TxtBoxFreqInTun1.Text) > MinInputFreq And CInt(TxtBoxFreqInTun1.Text) < MaxInputFreq Then
+                If IsNumeric(TxtBoxFreqInTun1.Text) AndAlso (CInt(TxtBoxFreqInTun1.Text) > MinInputFreq And CInt(TxtBoxFreqInTun1.Text) < MaxInputFreq) Then
                     FreqInTuner1 = CInt(TxtBoxFreqInTun1.Text)
                     FreqCorrect = True
 
@@ -229,7 +229,7 @@ Partial Public Class MainForm
 
                 ' This check runs even when the frequency failed, so the user can get two message
                 ' boxes from one click. For example, 1000 and 45000 are both refused.
-                If CInt(TxtBoxSymbRTun1.Text) > MinSymbolRate And CInt(TxtBoxSymbRTun1.Text) < MaxSymbolRate Then
+                If IsNumeric(TxtBoxSymbRTun1.Text) AndAlso (CInt(TxtBoxSymbRTun1.Text) > MinSymbolRate And CInt(TxtBoxSymbRTun1.Text) < MaxSymbolRate) Then
                     SymbolRateInTuner1 = CInt(TxtBoxSymbRTun1.Text)
                     SRCorrect = True
                 Else
@@ -393,7 +393,7 @@ Partial Public Class MainForm
 
             If StrComp(TunerData.InputTuner(1).Signal, "DVBS") = 0 Then
                 'check if data on form are correct
-                If CInt(TxtBoxFreqInTun2.Text) > MinInputFreq And CInt(TxtBoxFreqInTun2.Text) < MaxInputFreq Then
+                If IsNumeric(TxtBoxFreqInTun2.Text) AndAlso (CInt(TxtBoxFreqInTun2.Text) > MinInputFreq And CInt(TxtBoxFreqInTun2.Text) < MaxInputFreq) Then
                     FreqInTuner2 = CInt(TxtBoxFreqInTun2.Text)
                     FreqCorrect = True
 
@@ -406,7 +406,7 @@ Partial Public Class MainForm
                     IfEverythingCorrect = False
                 End If
 
-                If CInt(TxtBoxSymbRTun2.Text) > MinSymbolRate And CInt(TxtBoxSymbRTun2.Text) < MaxSymbolRate Then
+                If IsNumeric(TxtBoxSymbRTun2.Text) AndAlso (CInt(TxtBoxSymbRTun2.Text) > MinSymbolRate And CInt(TxtBoxSymbRTun2.Text) < MaxSymbolRate) Then
                     SymbolRateInTuner2 = CInt(TxtBoxSymbRTun2.Text)
                     SRCorrect = True
                 Else
@@ -556,7 +556,7 @@ Partial Public Class MainForm
 
             If StrComp(TunerData.InputTuner(2).Signal, "DVBS") = 0 Then
                 'check if data on form are correct
-                If CInt(TxtBoxFreqInTun3.Text) > MinInputFreq And CInt(TxtBoxFreqInTun3.Text) < MaxInputFreq Then
+                If IsNumeric(TxtBoxFreqInTun3.Text) AndAlso (CInt(TxtBoxFreqInTun3.Text) > MinInputFreq And CInt(TxtBoxFreqInTun3.Text) < MaxInputFreq) Then
                     FreqInTuner3 = CInt(TxtBoxFreqInTun3.Text)
                     FreqCorrect = True
 
@@ -569,7 +569,7 @@ Partial Public Class MainForm
                     IfEverythingCorrect = False
                 End If
 
-                If CInt(TxtBoxSymbRTun3.Text) > MinSymbolRate And CInt(TxtBoxSymbRTun3.Text) < MaxSymbolRate Then
+                If IsNumeric(TxtBoxSymbRTun3.Text) AndAlso (CInt(TxtBoxSymbRTun3.Text) > MinSymbolRate And CInt(TxtBoxSymbRTun3.Text) < MaxSymbolRate) Then
                     SymbolRateInTuner3 = CInt(TxtBoxSymbRTun3.Text)
                     SRCorrect = True
                 Else

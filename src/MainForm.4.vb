@@ -27,7 +27,7 @@ Partial Public Class MainForm
                 ' Both bounds are exclusive, so a value equal to MinInputFreq or MaxInputFreq is
                 ' rejected. The limits are set in UserInterfaceSetup from input 1's signal type:
                 ' 950..2150 for DVBS, 177..865 otherwise.
-                If CInt(TxtBoxFreqInTun4.Text) > MinInputFreq And CInt(TxtBoxFreqInTun4.Text) < MaxInputFreq Then
+                If IsNumeric(TxtBoxFreqInTun4.Text) AndAlso (CInt(TxtBoxFreqInTun4.Text) > MinInputFreq And CInt(TxtBoxFreqInTun4.Text) < MaxInputFreq) Then
                     FreqInTuner4 = CInt(TxtBoxFreqInTun4.Text)
                     FreqInRange = True
                 Else
@@ -41,7 +41,7 @@ Partial Public Class MainForm
 
                 ' This check runs even when the frequency failed, so the user can see both
                 ' messages in one click. The bounds are exclusive here too.
-                If (CInt(TxtBoxSymbRTun4.Text) > MinSymbolRate) And (CInt(TxtBoxSymbRTun4.Text) < MaxSymbolRate) Then
+                If IsNumeric(TxtBoxSymbRTun4.Text) AndAlso ((CInt(TxtBoxSymbRTun4.Text) > MinSymbolRate) And (CInt(TxtBoxSymbRTun4.Text) < MaxSymbolRate)) Then
                     SymbolRateInTuner4 = CInt(TxtBoxSymbRTun4.Text)
                     SRvalid = True
                 Else

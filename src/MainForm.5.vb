@@ -84,7 +84,7 @@ Partial Public Class MainForm
 				Default_LCN += 1
 			End While
 			DestProgram_LCN = Default_LCN
-			SetNewLCNOut(I_S, Temp_LCN, DestProgram_LCN)
+			SetNewLCNOut(I_S, ArrayProgramsData(I_S, Indx).ProgramNumber, DestProgram_LCN)
 		End If
 
 		' The program is added only when the match result differs from the selected output number
@@ -584,7 +584,7 @@ Partial Public Class MainForm
 		' Any other index, including -1 when the selection is cleared, falls back to 64.
 		Case Else
 			ArrayDacConfig(0).Costellation = 64
-			CmbBoxCostOut1.SelectedItem = 2
+			CmbBoxCostOut1.SelectedIndex = 2
 		End Select
 
 		' The constellation is stored first because the data rate shown is computed from
@@ -603,7 +603,7 @@ Partial Public Class MainForm
 			ArrayDacConfig(1).Costellation = 64
 		Case Else
 			ArrayDacConfig(1).Costellation = 64
-			CmbBoxCostOut2.SelectedItem = 2
+			CmbBoxCostOut2.SelectedIndex = 2
 		End Select
 
 		LblmaxDataRateOut2.Text = "MaxDataRate=" & GetDVBTmaxDataRateOut(1) & "Mbit/s"
@@ -620,7 +620,7 @@ Partial Public Class MainForm
 			ArrayDacConfig(2).Costellation = 64
 		Case Else
 			ArrayDacConfig(2).Costellation = 64
-			CmbBoxCostOut3.SelectedItem = 2
+			CmbBoxCostOut3.SelectedIndex = 2
 		End Select
 
 		LblmaxDataRateOut3.Text = "MaxDataRate=" & GetDVBTmaxDataRateOut(2) & "Mbit/s"

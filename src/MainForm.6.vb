@@ -20,7 +20,7 @@ Partial Public Class MainForm
             ' value.
             Case Else
                 ArrayDacConfig(3).Costellation = 64
-                CmbBoxCostOut4.SelectedItem = 2
+                CmbBoxCostOut4.SelectedIndex = 2
         End Select
         ' Every setting handler of an output refreshes this label after storing, so a new setting
         ' that affects the rate needs the same refresh.
@@ -43,7 +43,7 @@ Partial Public Class MainForm
             ' Any other index, including -1, falls back to the last value.
             Case Else
                 ArrayDacConfig(0).CodeRate = 78
-                CmbBoxCROut1.SelectedItem = 3
+                CmbBoxCROut1.SelectedIndex = 4
         End Select
         LblmaxDataRateOut1.Text = "MaxDataRate=" & GetDVBTmaxDataRateOut(0) & "Mbit/s"
     End Sub
@@ -61,7 +61,7 @@ Partial Public Class MainForm
                 ArrayDacConfig(1).CodeRate = 78
             Case Else
                 ArrayDacConfig(1).CodeRate = 78
-                CmbBoxCROut2.SelectedItem = 3
+                CmbBoxCROut2.SelectedIndex = 4
         End Select
         LblmaxDataRateOut2.Text = "MaxDataRate=" & GetDVBTmaxDataRateOut(1) & "Mbit/s"
     End Sub
@@ -79,7 +79,7 @@ Partial Public Class MainForm
                 ArrayDacConfig(2).CodeRate = 78
             Case Else
                 ArrayDacConfig(2).CodeRate = 78
-                CmbBoxCROut3.SelectedItem = 3
+                CmbBoxCROut3.SelectedIndex = 4
         End Select
         LblmaxDataRateOut3.Text = "MaxDataRate=" & GetDVBTmaxDataRateOut(2) & "Mbit/s"
     End Sub
@@ -97,7 +97,7 @@ Partial Public Class MainForm
                 ArrayDacConfig(3).CodeRate = 78
             Case Else
                 ArrayDacConfig(3).CodeRate = 78
-                CmbBoxCROut4.SelectedItem = 3
+                CmbBoxCROut4.SelectedIndex = 4
         End Select
         LblmaxDataRateOut4.Text = "MaxDataRate=" & GetDVBTmaxDataRateOut(3) & "Mbit/s"
     End Sub

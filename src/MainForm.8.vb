@@ -150,7 +150,7 @@ Partial Public Class MainForm
         LblWAIT.Text = "Attendere istruzioni!"
 
         OpenFileDialog1.Filter = "Text file (*.MCS)|*.MCS"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then OpenFileDialog1.FileName = ""
         FileNameToOpen = OpenFileDialog1.FileName
 
         TabCtrlOutMux.Visible = False
@@ -164,6 +164,10 @@ Partial Public Class MainForm
             BackgroundWorker_FPGAupdate.RunWorkerAsync()
         Else
             MsgBox("File non selezionato o nome inferiore a 3 caratteri!")
+            TabCtrlOutMux.Visible = True
+            TabCtrlInputMux.Visible = True
+            BtnAddMux.Visible = True
+            BtnRemoveMux.Visible = True
         End If
 
     End Sub
@@ -252,7 +256,7 @@ Partial Public Class MainForm
                         RetrySendCounter = 0
                         RetryRowCounter = 0
                         ' Ripete fino a quando riceve l'asknoledge
-                        Do Until ((AsknowlegedOk = True) And (RetrySendCounter >= 5) And (RetryRowCounter >= 5))
+                        Do Until ((AsknowlegedOk = True) And (RetrySendCounter >= 5)) Or (RetryRowCounter >= 5)
 
                             ' 2) try SendCommand()
                             CmdSchedulerOnCOM.SetCommandToQueue(CommandToBoard)
@@ -305,9 +309,9 @@ Partial Public Class MainForm
 
                                 If NumeroRipetizioneCmd = 0 Then
                                     AsknowlegedOk = True
-                                    ' Both counters are pushed past 5 only here, so the line loop
-                                    ' ends only on a status 0 reply. A NACK, or a reply without
-                                    ' this line's ID, resends the same line with no upper limit.
+                                    ' Both counters are pushed past 5 here, so a status 0 reply
+                                    ' ends the line loop. A NACK, or a reply without this line's
+                                    ' ID, resends the same line at most five times.
                                     RetrySendCounter = 8
                                     RetryRowCounter = 8
                                 Else
@@ -323,6 +327,8 @@ Partial Public Class MainForm
                             End If
 
                         Loop
+                        ' A line still refused after five tries leaves the flash incomplete.
+                        If Not AsknowlegedOk Then e.Cancel = True
                     Else
                         'Wrong line
                         MsgBox("WrongLine: " + DummyLine)
@@ -337,6 +343,7 @@ Partial Public Class MainForm
                 'Success
             Catch
                 MsgBox("Error input file ", , Err.Description)
+                e.Cancel = True
 
 
             Finally
@@ -385,7 +392,7 @@ Partial Public Class MainForm
 
         TimerTempDAC.Start()
 
-        LblWAIT.Text = "FLASH aggiornata. Spegnere!"
+        If Not e.Cancelled Then LblWAIT.Text = "FLASH aggiornata. Spegnere!"
     End Sub
 
     Private Sub BtnDFUmode_Click(sender As System.Object, e As System.EventArgs) Handles BtnDFUmode.Click
@@ -435,9 +442,9 @@ Partial Public Class MainForm
             gLabelCounterReTx = gLabelCounterReTx + 1
         End If
 
-        ' The counter is not lowered here, so from the fourth resend on, every tick shows the
-        ' warning again.
+        ' The counter is lowered with each warning, so it shows again only after four more resends.
         If (gCounterRetrasmission > 3) Then
+            gCounterRetrasmission = 0
             MsgBox(GlobalRM.GetString("strMsgReplyAbsent1") + Chr(13) + GlobalRM.GetString("strMsgReplyAbsent2"))
         End If
 

@@ -46,6 +46,10 @@ Public Class BoardJobTests
                     form.BtnConfigTuner1.PerformClick()
                     Assert.Contains("Frequency out of range: 950..2150 MHz", Messages)
                     Assert.Equal("1200", form.TxtBoxFreqInTun1.Text)
+                    form.TxtBoxFreqInTun1.Text = ""
+                    form.TxtBoxSymbRTun1.Text = "fast"
+                    form.BtnConfigTuner1.PerformClick()
+                    Assert.Equal({"1200", "22000"}, {form.TxtBoxFreqInTun1.Text, form.TxtBoxSymbRTun1.Text})
                     Threading.Thread.Sleep(500)
                     Application.DoEvents()
                     Assert.Equal(sentBefore, BoardLog().Length)
@@ -63,12 +67,19 @@ Public Class BoardJobTests
                     WaitUntil(Function() MsgBoxQueueLang.ArrayMsgQueue.Any(Function(m) m.StrMsg1 = "strMsgCmdSyncErr") _
                                   Or Messages.Any(Function(m) m.StartsWith(form.GlobalRM.GetString("strMsgCmdSyncErr"))), "the out-of-step notice")
                     ConnectToBoard(form)
+                    ' Received text past the monitor's limit is trimmed, and what is kept is not sent back.
+                    Dim received As String = String.Concat(Enumerable.Repeat(">2 V Ver=2.04 ACK#" & vbCr, 600))
+                    form.UserPort1.ReceivedDataLength = received.Length
+                    GetType(MainForm).GetMethod("AccessForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                        .Invoke(form, {"AppendToMonitorTextBox", received, Color.Black})
+                    Assert.InRange(form.rtbMonitor.TextLength, 1, 10000)
                     form.rtbMonitor.AppendText(">5 V 1")
                     form.rtbMonitor.AppendText(" #")
                     WaitForBoardLine("<< >5 V 1 #")
                     WaitUntil(Function() form.rtbMonitor.Text.EndsWith(">5 V Ver=1.17 Prod=TW8802 MaxProgs=120 ACK#" & vbCr) _
                                   Or form.rtbMonitor.Text.EndsWith(">5 V Ver=1.17 Prod=TW8802 MaxProgs=120 ACK#" & vbLf),
                               "the reply in the monitor")
+                    Assert.DoesNotContain(BoardLog(), Function(l) l.StartsWith("<< ") And l.Contains("ACK#"))
                 End Sub)
     End Sub
 
@@ -92,6 +103,25 @@ Public Class BoardJobTests
                     WaitForBoardLine(">> >3 M Dest=1 RF=1 Cost=16 CodeRate=23 GuardInterval=16 ACK#")
                     WaitUntil(Function() form.LblWAIT.Visible = False And CmdSchedulerOnCOM.GetHowManyCmdsIntoQueue() = 0, "the queue")
                     Assert.Equal(546000, MuxOutData.ArrayDacConfig(0).OutFreq)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FpgaUpdateSendsTheFileByLinesAndStopsResendingARefusedOne()
+        RunOnUi(Sub()
+                    StartBoard()
+                    Dim form As MainForm = StartProgram()
+                    ConnectToBoard(form)
+                    Dim mcs As String = IO.Path.Combine(IO.Path.GetTempPath(), "update.MCS")
+                    IO.File.WriteAllLines(mcs, {":00000001FF", ":0000000100"})
+                    AnswerFileDialog(form.OpenFileDialog1, mcs)
+                    form.BtnFPGAupdate.PerformClick()
+                    WaitForBoardLine(">> >2 L 0 ID=1 ACK#")
+                    WaitForBoardLine(">> >2 L 1 ID=2 ACK#")
+                    WaitForBoardLine("<< >2 I 0 #")
+                    Assert.InRange(BoardLog().Count(Function(l) l = "<< >2 L 2 :0000000100 #"), 5, 10)
+                    Assert.NotEqual("FLASH aggiornata. Spegnere!", form.LblWAIT.Text)
+                    IO.File.Delete(mcs)
                 End Sub)
     End Sub
 

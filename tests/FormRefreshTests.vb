@@ -82,6 +82,12 @@ Public Class FormRefreshTests
                     form.rtbMonitor.AppendText(">2 P 1 0 #")
                     WaitForBoardLine(">> >2 P Idx=0 PrgN=101 Src=1 Dest=00 StrType=2 Bw=3000 LCN=42 Scramble=0 ACK#")
 
+                    ' A program with no LCN of its own gets the first free one, kept under its program number.
+                    form.ListBoxPrgsInput1.SelectedIndex = 2
+                    form.BtnAddMux.PerformClick()
+                    Assert.Equal(500, form.ListBoxLCN_Output1.Items(0))
+                    Assert.Equal(500, ProgramData.ArrayProgramsData(0, 2).LCNProgramNew)
+
                     MuxOutData.AddProgramToOut(101, "News One", 0, 0, 42)
                     MuxOutData.SetEmptyMuxOut(0)
                     Assert.Equal(0, MuxOutData.HowManyOutPrgsPresent(0))

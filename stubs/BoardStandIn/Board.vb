@@ -169,7 +169,14 @@ Module Board
             Case ">2 I"
                 Return head & " " & a(2)
             Case ">2 L"
-                Return head & " 0 ID=" & a(2)
+                ' A record is written (status 0) when it is hex whose bytes, checksum included, add up to 0.
+                Dim sum As Integer = 0, value As Integer = 0
+                Dim record As String = If(a.Length > 3, a(3), "")
+                For i As Integer = 1 To record.Length - 2 Step 2
+                    If Not Integer.TryParse(record.Substring(i, 2), Globalization.NumberStyles.HexNumber, Nothing, value) Then sum = 1 : Exit For
+                    sum += value
+                Next
+                Return head & If(record.StartsWith(":") And sum Mod 256 = 0, " 0", " 1") & " ID=" & a(2)
             Case ">3 D"
                 If a.Length >= 4 Then ChannelFrequency = Arg(a, 2) : ChannelBandwidth = Arg(a, 3)
                 Return head & " ChFreq=" & ChannelFrequency & " ChBw=" & ChannelBandwidth
