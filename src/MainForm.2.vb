@@ -32,7 +32,7 @@ Private strConnectMsgState As String = ""
 ''' <summary>
 ''' Upper bound 3 gives four elements, one per tuner.
 ''' </summary>
-Public WaitingPATfromBaord(3) As Boolean
+Public WaitingPATfromBoard(3) As Boolean
 Private CommandsForPATCreated(3) As Boolean
 
 Private Default_LCN As Integer = 500
@@ -41,7 +41,7 @@ Private CI_ID_PrimoPrgElenco(1) As Integer
 
 ''' <summary>
 ''' System.Threading.Timer calls CheckStatus_Timeout on a thread-pool thread, not the UI thread. It
-''' starts running at construction with due time 0, and Form1_Load later reschedules it.
+''' starts running at construction with due time 0, and MainForm_Load later reschedules it.
 ''' </summary>
 Private myTimer_Timeout As New System.Threading.Timer(AddressOf CheckStatus_Timeout, Nothing, 0, 2000)
 
@@ -114,7 +114,7 @@ Private Sub AccessFormMarshal(ByVal action As String, ByVal formText As String, 
     AccessFormMarshalDelegate1 = AddressOf AccessForm
 
     ' Invoke runs AccessForm on the UI thread and blocks the caller until it finishes. It needs
-    ' the form handle, which exists because the handlers are added only at the end of Form1_Load,
+    ' the form handle, which exists because the handlers are added only at the end of MainForm_Load,
     ' after Me.Show.
     Invoke(AccessFormMarshalDelegate1, New Object() {action, formText, textColor})
 
@@ -429,7 +429,7 @@ Private Sub btnPort_Click _
 End Sub
 
 
-Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles MyBase.Load
 
     Me.Show()
@@ -445,7 +445,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     Dim indexTuner As Integer = 0
     While indexTuner <= 3
 
-        WaitingPATfromBaord(indexTuner) = False
+        WaitingPATfromBoard(indexTuner) = False
         CommandsForPATCreated(indexTuner) = False
 
         ProgramData.SetEmptyProgramStructure(indexTuner)
@@ -509,7 +509,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
             BtnConnectToBoard.Visible = UserPort1.PortOpen
 
 
-            ' Form1_Load runs on the UI thread, so AccessForm is called directly without
+            ' MainForm_Load runs on the UI thread, so AccessForm is called directly without
             ' marshaling.
             Call AccessForm("DisplayCurrentSettings", "", Color.Black)
             Call AccessForm("DisplayStatus", "", Color.Black)
@@ -529,7 +529,7 @@ Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArg
     AddHandler PortSettingsDialog.UserInterfacePortSettings, AddressOf SetPortParameters
 
     'locale definitions
-    AddHandler ComPorts.DeviceAnswerReadyToDecode, AddressOf DecodeMsgFromDevice2
+    AddHandler ComPorts.DeviceAnswerReadyToDecode, AddressOf DecodeMsgFromDevice
 
 
 End Sub
@@ -703,7 +703,7 @@ End Sub
 ''' is appended, and if " ACK#" is still absent the buffer is dropped and SetAgainLastCmdCounter is
 ''' called. So a reply may span at most two chunks.
 ''' </summary>
-Private Sub DecodeMsgFromDevice2(ByVal txtAnswerMsg As String)
+Private Sub DecodeMsgFromDevice(ByVal txtAnswerMsg As String)
     Dim AnswerDeviceComplete As Boolean = False
 
     If gAnswerfromDeviceReady Then
@@ -740,7 +740,7 @@ Private Sub DecodeMsgFromDevice2(ByVal txtAnswerMsg As String)
             ' any ">9 A" it finds there. Alarms also leave the retransmit flag and counter alone,
             ' so an alarm does not count as the answer to a pending command.
             If StrComp(answerHeader, ">9 A", CompareMethod.Text) = 0 Then
-                Call HandleAlarm_Message2(gAnswerFromDevicetoString)
+                Call HandleAlarm_Message(gAnswerFromDevicetoString)
 
             Else 'insert reply inside the queue
                 Call CmdSchedulerOnCOM.SetReplyToQueue(gAnswerFromDevicetoString)
@@ -759,7 +759,7 @@ Private Sub DecodeMsgFromDevice2(ByVal txtAnswerMsg As String)
 End Sub
 
 
-Public Sub HandleAlarm_Message2(ByVal AlarmString As String)
+Public Sub HandleAlarm_Message(ByVal AlarmString As String)
     Dim MsgBoxID As Integer
 
     AlarmWindows.SetNewAlarm(AlarmString)
@@ -798,23 +798,23 @@ End Sub
 
 ''' <summary>
 ''' Each run decodes at most one queued reply and then sends at most one queued command. Alarms are
-''' handled in DecodeMsgFromDevice2 instead.
+''' handled in DecodeMsgFromDevice instead.
 ''' </summary>
 Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
     Dim CmdAnswerDecoded As Integer
+    Dim ReplyFromBoard As String
     Dim CmdToBoard As String
-    Dim PartOfReply As String
     Dim MsgBoxID As Integer
 
     Dim check_restart_needed As Integer
 
     If CmdSchedulerOnCOM.GetHowManyReplyIntoQueue() > 0 Then
-        CmdToBoard = CmdSchedulerOnCOM.GetReplyFromQueue()
+        ReplyFromBoard = CmdSchedulerOnCOM.GetReplyFromQueue()
 
         ' there is a reply
-        If Char.IsNumber(CmdToBoard, 1) Then
-            CmdAnswerDecoded = CInt(CmdToBoard.Substring(1, 1))
+        If Char.IsNumber(ReplyFromBoard, 1) Then
+            CmdAnswerDecoded = CInt(ReplyFromBoard.Substring(1, 1))
         Else
             CmdAnswerDecoded = 10
         End If
@@ -826,39 +826,39 @@ Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.Compon
                 'rispota [Tuner :0]
                 Dim PositionTunerSubString, PositionIn As Integer
                 Dim NumTuner As String
-                PositionTunerSubString = CmdToBoard.IndexOf("Tuner")
+                PositionTunerSubString = ReplyFromBoard.IndexOf("Tuner")
                 ' The single character right after "Tuner" is read as a 1-based tuner number and
                 ' turned into a 0-based index for TunerData.
-                NumTuner = CmdToBoard.Substring(PositionTunerSubString + 5, 1)
+                NumTuner = ReplyFromBoard.Substring(PositionTunerSubString + 5, 1)
                 PositionIn = CInt(NumTuner) - 1
-                TunerData.TunerDataDownloadFromBoard(PositionIn, CmdToBoard)
+                TunerData.TunerDataDownloadFromBoard(PositionIn, ReplyFromBoard)
 
             Case 2
-                If CmdToBoard.Contains(">2 ") Then
-                    ProgramData.ProgramDataDownloadFromBoard(CmdToBoard)
+                If ReplyFromBoard.Contains(">2 ") Then
+                    ProgramData.ProgramDataDownloadFromBoard(ReplyFromBoard)
                 End If
 
             Case 3
 
-                If CmdToBoard.Contains(">3 ") Then
-                    MuxOutData.MuxOutDataDownloadFromBoard(CmdToBoard)
+                If ReplyFromBoard.Contains(">3 ") Then
+                    MuxOutData.MuxOutDataDownloadFromBoard(ReplyFromBoard)
                 End If
 
             Case 4
                 ' actually not used
 
             Case 5
-                If CmdToBoard.Contains(">5 ") Then
+                If ReplyFromBoard.Contains(">5 ") Then
                     ' A result of 1 queues the close-application message. Only a result of 0 on a
                     ' ">5 Q " reply rebuilds the user interface.
-                    check_restart_needed = TunerData.InizializeBoard(CmdToBoard)
+                    check_restart_needed = TunerData.InizializeBoard(ReplyFromBoard)
 
                     If check_restart_needed = 1 Then
                         MsgBoxID = MsgBoxQueueLang.GetFreeMsgBoxIDQueue()
                         MsgBoxQueueLang.SetMsgBoxQueue("strMsgCloseApp", MsgBoxID, True)
                     End If
 
-                    If CmdToBoard.Contains(">5 Q ") And check_restart_needed = 0 Then ' Completed ReHello
+                    If ReplyFromBoard.Contains(">5 Q ") And check_restart_needed = 0 Then ' Completed ReHello
                         Call UserInterfaceSetup()
                     End If
                 Else ' wrong board baud rate
@@ -867,13 +867,13 @@ Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.Compon
                 End If
 
             Case 6
-                If CmdToBoard.Contains(">6 ") Then
-                    ProgramData.HandleCAM_Message(CmdToBoard)
+                If ReplyFromBoard.Contains(">6 ") Then
+                    ProgramData.HandleCAM_Message(ReplyFromBoard)
                 End If
 
             Case 7
                 ' Update ready
-                If CmdToBoard.Contains(">7 D") Then
+                If ReplyFromBoard.Contains(">7 D") Then
                     MsgBoxID = MsgBoxQueueLang.GetFreeMsgBoxIDQueue()
                     MsgBoxQueueLang.SetMsgBoxQueue("strMsgUpdateReady1", MsgBoxID, True)
                     MsgBoxQueueLang.SetMsgBoxQueue("strMsgUpdateReady2", MsgBoxID, True)
@@ -882,12 +882,12 @@ Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.Compon
                 End If
 
             Case 9
-                If CmdToBoard.Contains(">9 A") Then
+                If ReplyFromBoard.Contains(">9 A") Then
                     MsgBox("Errore: nella coda risposte non devono essere presenti allarmi!")
                 End If
 
             Case Else
-                MsgBox("[MainForm]:Errore decodifica menu BackgroundWorker1_DoWork " + CmdToBoard)
+                MsgBox("[MainForm]:Errore decodifica menu BackgroundWorker1_DoWork " + ReplyFromBoard)
 
         End Select
 
@@ -898,10 +898,10 @@ Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.Compon
     ' it.
     If CmdSchedulerOnCOM.CanBeSendCmdsIntoQueue() Then
         BeginInvoke(New MethodInvoker(Sub() LblWAIT.Enabled = True))
-        PartOfReply = CmdSchedulerOnCOM.GetCommandFromQueue()
+        CmdToBoard = CmdSchedulerOnCOM.GetCommandFromQueue()
 
-        If PartOfReply.Length > 0 Then
-            Call UserPort1.WriteToComPort(PartOfReply)
+        If CmdToBoard.Length > 0 Then
+            Call UserPort1.WriteToComPort(CmdToBoard)
             Call myTimer_Timeout.Change(CmdSchedulerOnCOM.GetTimeoutForLastCmd(), CmdSchedulerOnCOM.GetTimeoutForLastCmd())
             gRetransmitCmdTimeout = True
         End If

@@ -143,7 +143,7 @@ Partial Public Class MainForm
 
             ' A locked input with no program list yet: TimerPATdownload asks the board for it.
             If InputTuner.TSLocked And ProgramData.ProgramsAvailableOnInputs(Input) = -1 Then
-                WaitingPATfromBaord(Input) = True
+                WaitingPATfromBoard(Input) = True
                 TimerPATdownload.Start()
             End If
 

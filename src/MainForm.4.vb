@@ -189,9 +189,9 @@ Partial Public Class MainForm
         End If
 
         ' update hour 
-        Dim DayOfYear As Int32
+        Dim DayOfMonth As Int32
         ' DateAndTime.Day returns the day of the month, 1..31.
-        DayOfYear = DateAndTime.Day(DateAndTime.Now)
+        DayOfMonth = DateAndTime.Day(DateAndTime.Now)
 
         Dim str, YY As String
         str = CStr(DateAndTime.Year(DateAndTime.Now))
@@ -199,7 +199,7 @@ Partial Public Class MainForm
         YY = str.Substring(2)
         ' Fields are not zero-padded, so 9:05:03 is sent as "9 5 3". Weekday counts Sunday as 1
         ' through Saturday as 7.
-        BoardCmd = ">5 T " & CStr(DateAndTime.Hour(DateAndTime.Now)) & " " & CStr(DateAndTime.Minute(DateAndTime.Now)) & " " & CStr(DateAndTime.Second(DateAndTime.Now)) & " " & CStr(DateAndTime.Weekday(DateAndTime.Now, FirstDayOfWeek.Sunday)) & " " & CStr(DayOfYear) & " " & CStr(DateAndTime.Month(DateAndTime.Now)) & " " & YY & " #" & Chr(13)
+        BoardCmd = ">5 T " & CStr(DateAndTime.Hour(DateAndTime.Now)) & " " & CStr(DateAndTime.Minute(DateAndTime.Now)) & " " & CStr(DateAndTime.Second(DateAndTime.Now)) & " " & CStr(DateAndTime.Weekday(DateAndTime.Now, FirstDayOfWeek.Sunday)) & " " & CStr(DayOfMonth) & " " & CStr(DateAndTime.Month(DateAndTime.Now)) & " " & YY & " #" & Chr(13)
         If Not CmdSchedulerOnCOM.GetIfCmdsIntoQueueFull Then
             CmdSchedulerOnCOM.SetCommandToQueue(BoardCmd)
         Else
@@ -622,8 +622,8 @@ Partial Public Class MainForm
         For InputID = 0 To (TunerData.NumberOfInput - 1) 'dl input disponibli
 
             'controlla se c'è un canale che sta' effettivamente inviando info PAT e non è ancora stato verificato da coda
-            If WaitingPATfromBaord(InputID) = True And ProgramData.ProgramsAvailableOnInputs(InputID) = -1 And TunerData.InputTuner(InputID).TSLocked = True Then
-                input = CInt(InputID + 1)
+            If WaitingPATfromBoard(InputID) = True And ProgramData.ProgramsAvailableOnInputs(InputID) = -1 And TunerData.InputTuner(InputID).TSLocked = True Then
+                input = InputID + 1
 
                 CommandToBoard = ">2 S " & input & " " & "#" & CR     ' richiede programmi PAT 
                 ' This skips the request if it matches the last command sent, so a tick does not
@@ -682,17 +682,17 @@ Partial Public Class MainForm
         Next
 
         'cerca se sono arrivati tutti programmi 
-        Dim Witing As Int32 = TunerData.NumberOfInput
+        Dim Waiting As Int32 = TunerData.NumberOfInput
         For InputID = 0 To (TunerData.NumberOfInput - 1)
-            ' An input with no stored programmes keeps Witing above zero, so the timer keeps
+            ' An input with no stored programmes keeps Waiting above zero, so the timer keeps
             ' running.
             If ProgramData.GetProgramAvaliableOnInput(InputID) > 0 Then
-                Witing -= 1
+                Waiting -= 1
             End If
         Next InputID
 
         ' verifica se si staccano i timers
-        If Witing = 0 Then
+        If Waiting = 0 Then
             TimerPATdownload.Stop()
         End If
 

@@ -177,7 +177,7 @@ Partial Public Class MainForm
         Dim CommandReply As String
         Dim CommandSend As String
         Dim retval As Integer
-        Dim DummyLine As String
+        Dim McsLine As String
         Dim ReplyID As String
         Dim McsRowCounter As Integer = 0
         Dim RetrySendCounter As Integer
@@ -241,16 +241,16 @@ Partial Public Class MainForm
                 FileOpen(1, OpenFileDialog1.FileName, OpenMode.Input)
                 'Do until file is not ended and read all line
                 Do Until EOF(1)
-                    DummyLine = LineInput(1)
+                    McsLine = LineInput(1)
                     McsRowCounter = McsRowCounter + 1
                     LineCounter = LineCounter + 1
 
                     ' 1)check if char letter = ":" in the line ->this char represent first letter of MCS byte
-                    If (DummyLine.Contains(":")) Then
+                    If (McsLine.Contains(":")) Then
                         ' LineCounter counts every file line, including skipped ones, so the
                         ' number sent matches the row in the file. Row 3 ":10..." becomes ">2 L 3
                         ' :10... #", and its reply must carry "ID=3".
-                        CommandToBoard = ">2 L " + CStr(LineCounter) + " " + DummyLine + " #" + Chr(13)
+                        CommandToBoard = ">2 L " + CStr(LineCounter) + " " + McsLine + " #" + Chr(13)
 
                         AsknowlegedOk = False
                         RetrySendCounter = 0
@@ -331,7 +331,7 @@ Partial Public Class MainForm
                         If Not AsknowlegedOk Then e.Cancel = True
                     Else
                         'Wrong line
-                        MsgBox("WrongLine: " + DummyLine)
+                        MsgBox("WrongLine: " + McsLine)
                     End If
 
 
