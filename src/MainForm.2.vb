@@ -476,8 +476,8 @@ Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.Event
     TimerCAMmonitor.Enabled = True
     TimerCAMmonitor.Start()
 
-    ' MinSymbolRate is used here as 1000 ms, so missing ports are polled once a second.
-    tmrLookForPortChanges.Interval = MinSymbolRate
+    ' Missing ports are polled once a second.
+    tmrLookForPortChanges.Interval = 1000
     tmrLookForPortChanges.Stop()
 
     TimerFormUpdate.Enabled = True

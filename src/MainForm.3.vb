@@ -267,10 +267,9 @@ Partial Public Class MainForm
                         MsgBox(GlobalRM.GetString("strMsgCodaPiena"))
                     End If
 
-                    ' MinSymbolRate is used here as a x1000 scale. For example, 1200 and 27500
-                    ' become 1200000 and 27500000. This is Integer arithmetic: 45000 * 1000 fits,
+                    ' Scaled by 1000, for example 1200 and 27500 become 1200000 and 27500000. This is Integer arithmetic: 45000 * 1000 fits,
                     ' but the frequency must stay below 2147484 for the product to fit.
-                    CommandToBoard = ">1 T 1 " & FreqInTuner1 * MinSymbolRate & " " & SymbolRateInTuner1 * MinSymbolRate & " " & "#" & vbCr
+                    CommandToBoard = ">1 T 1 " & FreqInTuner1 * 1000 & " " & SymbolRateInTuner1 * 1000 & " " & "#" & vbCr
 
                     If (CmdSchedulerOnCOM.GetIfCmdsIntoQueueFull = False) Then
                         CmdSchedulerOnCOM.SetCommandToQueue(CommandToBoard)
@@ -441,7 +440,7 @@ Partial Public Class MainForm
 
                     ' Scaled by 1000, for example 11000 becomes 11000000. The frequency must stay
                     ' below 2147484 to fit in Integer.
-                    CommandToBoard = ">1 T 2 " & FreqInTuner2 * MinSymbolRate & " " & SymbolRateInTuner2 * MinSymbolRate & " " & "#" & vbCr
+                    CommandToBoard = ">1 T 2 " & FreqInTuner2 * 1000 & " " & SymbolRateInTuner2 * 1000 & " " & "#" & vbCr
                     If (CmdSchedulerOnCOM.GetIfCmdsIntoQueueFull = False) Then
                         CmdSchedulerOnCOM.SetCommandToQueue(CommandToBoard)
                     Else
@@ -605,7 +604,7 @@ Partial Public Class MainForm
 
                     ' Scaled by 1000, for example 12500 becomes 12500000. The product must stay
                     ' within Integer.
-                    CommandToBoard = ">1 T 3 " & FreqInTuner3 * MinSymbolRate & " " & SymbolRateInTuner3 * MinSymbolRate & " " & "#" & vbCr
+                    CommandToBoard = ">1 T 3 " & FreqInTuner3 * 1000 & " " & SymbolRateInTuner3 * 1000 & " " & "#" & vbCr
                     If (CmdSchedulerOnCOM.GetIfCmdsIntoQueueFull = False) Then
                         CmdSchedulerOnCOM.SetCommandToQueue(CommandToBoard)
                     Else

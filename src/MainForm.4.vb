@@ -74,10 +74,9 @@ Partial Public Class MainForm
                         MsgBox(GlobalRM.GetString("strMsgCodaPiena"))
                     End If
 
-                    ' Frequency and symbol rate are both multiplied by MinSymbolRate before
-                    ' sending, so changing that bound also changes the values in this command. The
+                    ' Frequency and symbol rate are both multiplied by 1000 before sending. The
                     ' DVBT branch sends its frequency unscaled.
-                    CommandToBoard = ">1 T 4 " & CStr(FreqInTuner4 * MinSymbolRate) & " " & CStr(SymbolRateInTuner4 * MinSymbolRate) & " #" & CR
+                    CommandToBoard = ">1 T 4 " & CStr(FreqInTuner4 * 1000) & " " & CStr(SymbolRateInTuner4 * 1000) & " #" & CR
                     If Not CmdSchedulerOnCOM.GetIfCmdsIntoQueueFull Then
                         CmdSchedulerOnCOM.SetCommandToQueue(CommandToBoard)
                     Else

@@ -527,9 +527,9 @@ Partial Public Class MainForm
 
 			'idx = 0...3
 			For idx = 0 To 3 Step 1
-				' Each output is offset by idx * Temp * MinSymbolRate from the first. Example:
-				' output 3 (idx 2) with Temp 8 is COut1 + 16 * MinSymbolRate.
-				ArrayDacConfig(idx).OutFreq = COut1 + (idx * Temp * MinSymbolRate)
+				' Each output is offset by idx * Temp * 1000 from the first. Example:
+				' output 3 (idx 2) with Temp 8 is COut1 + 16000.
+				ArrayDacConfig(idx).OutFreq = COut1 + (idx * Temp * 1000)
 			Next
 
 			For idx = 0 To 3 Step 1

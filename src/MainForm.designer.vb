@@ -370,7 +370,7 @@ Partial Public Class MainForm
         '
         'tmrLookForPortChanges
         '
-        Me.tmrLookForPortChanges.Interval = MinSymbolRate
+        Me.tmrLookForPortChanges.Interval = 1000
         '
         'ButtonTuner1
         '
