@@ -66,7 +66,7 @@ Public Sub New()
         System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(UserCultSelected)
 
         ' The base name must match the embedded resource name, or GetString fails at run time.
-        GlobalRM = New Resources.ResourceManager("ComPortTerminal.WinFormStrings", GetType(MainForm).Assembly)
+        GlobalRM = New Resources.ResourceManager("COMPortTerminal.WinFormStrings", GetType(MainForm).Assembly)
 
         InitializeComponent()
 

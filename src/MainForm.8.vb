@@ -214,12 +214,12 @@ Partial Public Class MainForm
             'Attende che parta e esce
         Loop While CmdSchedulerOnCOM.GetHowManyCmdsIntoQueue() > 0
 
-        ' Se nella coda Ã¨ presente una risposta valida la legge.
+        ' Se nella coda è presente una risposta valida la legge.
         Do
             ' Attende risposta da finirmare
         Loop While CmdSchedulerOnCOM.GetHowManyReplyIntoQueue() = 0
         'Cancello la risposta che era presente in coda
-        ' la cancelliamo senza analisi perchÃ¨ Ã¨ la risposta del comando scrittura in corso
+        ' la cancelliamo senza analisi perchè è la risposta del comando scrittura in corso
         Do
             'reinizializza la coda di ricezione
         Loop While CmdSchedulerOnCOM.GetHowManyReplyIntoQueue() > 0
@@ -420,7 +420,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    'testo se Ã¨ stato  scollegato il cavo senza sconnettere la scheda
+    'testo se è stato  scollegato il cavo senza sconnettere la scheda
     Private Sub TimerUSBcableRemove_Tick(sender As System.Object, e As System.EventArgs) Handles TimerUSBcableRemove.Tick
         ' The port and the form are closed as soon as the selected port is no longer listed.
         If UserPort1.GetComPortsIfAvailable(UserPort1.SelectedPort.PortName) = False Then
