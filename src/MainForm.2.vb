@@ -371,10 +371,10 @@ Private Sub UsePreferencesToSelectParameters()
     'Set initial communications parameters using the dialog box default (most-recently-used) values.
     'If the values don't exist, use the first on the list.
 
-    MyPortSettingsDialog.SelectComPort(CStr(UserPort1.SavedPortName))
-    MyPortSettingsDialog.SelectBitRate(CInt(UserPort1.SavedBitRate))
+    MyPortSettingsDialog.SelectComPort(UserPort1.SavedPortName)
+    MyPortSettingsDialog.SelectBitRate(UserPort1.SavedBitRate)
     UserPort1.SelectedPort.BaudRate = UserPort1.SavedBitRate
-    MyPortSettingsDialog.SelectHandshaking(CType(UserPort1.SavedHandshake, Handshake))
+    MyPortSettingsDialog.SelectHandshaking(UserPort1.SavedHandshake)
     UserPort1.SelectedPort.Handshake = UserPort1.SavedHandshake
     MyPortSettingsDialog.chkOpenComPortOnStartup.Checked = savedOpenPortOnStartup
 
@@ -419,9 +419,9 @@ Private Sub btnPort_Click _
     MyPortSettingsDialog.DisplayComPorts()
     ' The dialog is preloaded with the live port values. ParameterChanged is cleared so only edits
     ' made in the dialog mark a change.
-    MyPortSettingsDialog.SelectComPort(CStr(UserPort1.SelectedPort.PortName))
-    MyPortSettingsDialog.SelectBitRate(CInt(UserPort1.SelectedPort.BaudRate))
-    MyPortSettingsDialog.SelectHandshaking(CType(UserPort1.SelectedPort.Handshake, Handshake))
+    MyPortSettingsDialog.SelectComPort(UserPort1.SelectedPort.PortName)
+    MyPortSettingsDialog.SelectBitRate(UserPort1.SelectedPort.BaudRate)
+    MyPortSettingsDialog.SelectHandshaking(UserPort1.SelectedPort.Handshake)
     UserPort1.ParameterChanged = False
 
     'Display the Settings dialog box.
@@ -568,12 +568,12 @@ Private Sub tmrLookForPortChanges_Tick(ByVal sender As System.Object, _
         DisplayStatus("COM port(s) found.", Color.Black)
 
         MyPortSettingsDialog.DisplayComPorts()
-        MyPortSettingsDialog.SelectComPort(CStr(UserPort1.SavedPortName))
-        MyPortSettingsDialog.SelectBitRate(CInt(UserPort1.SavedBitRate))
-        MyPortSettingsDialog.SelectHandshaking(CType(UserPort1.SavedHandshake, Handshake))
+        MyPortSettingsDialog.SelectComPort(UserPort1.SavedPortName)
+        MyPortSettingsDialog.SelectBitRate(UserPort1.SavedBitRate)
+        MyPortSettingsDialog.SelectHandshaking(UserPort1.SavedHandshake)
 
-        SetPortParameters(CStr(UserPort1.SavedPortName), CInt(UserPort1.SavedBitRate),
-            CType(UserPort1.SavedHandshake, Handshake))
+        SetPortParameters(UserPort1.SavedPortName, UserPort1.SavedBitRate,
+            UserPort1.SavedHandshake)
 
         DisplayCurrentSettings()
 

@@ -18,7 +18,7 @@ Partial Public Class MainForm
             ' True, so the DVBT branch, which has no range check, always shows it.
             Dim FreqInRange, SRvalid As Boolean
             Dim FreqValid As Boolean = True
-            Dim Tone, VoltageLevel, Polarization, Power, SAT As String
+            Dim Tone, Polarization, Power, SAT As String
 
             'setta nuova configurazione tuner
 
@@ -647,7 +647,7 @@ Partial Public Class MainForm
             ' This runs only once the board has reported a positive count and nothing is stored
             ' yet, and only once per tuner configuration because of CommandsForPATCreated.
             If ProgramData.ProgramsAvailableOnInputs(InputID) > 0 And ProgramData.GetProgramAvaliableOnInput(InputID) = 0 And CommandsForPATCreated(InputID) = False Then
-                input = CInt(InputID + 1)
+                input = InputID + 1
                 Dim InputChs As Int32
                 ' Programmes are indexed from 0 to count - 1, with one info request and one name
                 ' request for each.

@@ -8,7 +8,7 @@ Partial Public Class MainForm
 	Private Sub BtnAddMux_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddMux.Click
 		Dim PrgCounter, I_S, I_O, Indx, Prg_Avaliable, Cnt As Integer
 		Dim PrgMuxName As String
-		Dim DestProgram_LCN, Temp_LCN As Integer
+		Dim DestProgram_LCN As Integer
 		Dim PrgNumber As Integer
 		
 		'Find the Source Selected
@@ -482,9 +482,9 @@ Partial Public Class MainForm
 				LblFreqOut3.Text = (postemp + 2) & " " & (FreqOutput1 + 2 * 8000)
 				LblFreqOut4.Text = (postemp + 3) & " " & (FreqOutput1 + 3 * 8000)
 			Else
-				LblFreqOut2.Text = CInt(FreqOutput1 + 1 * 7000)
-				LblFreqOut3.Text = CInt(FreqOutput1 + 2 * 7000)
-				LblFreqOut4.Text = CInt(FreqOutput1 + 3 * 7000)
+				LblFreqOut2.Text = FreqOutput1 + 1 * 7000
+				LblFreqOut3.Text = FreqOutput1 + 2 * 7000
+				LblFreqOut4.Text = FreqOutput1 + 3 * 7000
 			End If
 
 		Else

@@ -20,7 +20,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     ' GetSelected throws ArgumentOutOfRangeException if the list holds fewer than
                     ' ProgramsMax rows. The list must therefore hold a row for every program
                     ' available on input 0.
@@ -125,7 +125,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput1.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -197,7 +197,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -282,7 +282,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -354,7 +354,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -424,7 +424,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -494,7 +494,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -564,7 +564,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -634,7 +634,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -704,7 +704,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -774,7 +774,7 @@ Partial Public Class MainForm
             If ProgramsMax > 0 Then
                 Dim IDprogramSelected As Integer = -1
                 'cerco l'indice del programma selezionato
-                For i = 0 To CInt(ProgramsMax - 1)
+                For i = 0 To ProgramsMax - 1
                     If ListBoxPrgsInput2.GetSelected(i) Then
                         IDprogramSelected = i
                     End If
@@ -940,14 +940,14 @@ Partial Public Class MainForm
     Private Sub TabCtrlInputMux_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabCtrlInputMux.SelectedIndexChanged
         ' With two inputs only tabs 0 and 1 are allowed; with one input only tab 0. Any other
         ' input count sets no limit. The message appears while the refused tab is still shown.
-        If (CInt(TunerData.NumberOfInput) = 2 And CInt(TabCtrlInputMux.SelectedIndex) > 1) Then
+        If (TunerData.NumberOfInput = 2 And TabCtrlInputMux.SelectedIndex > 1) Then
             MsgBox(GlobalRM.GetString("strMsgNotInst"))
             ' SelectTab(0) raises this handler again. Index 0 passes both tests, so the call does
             ' not repeat.
             TabCtrlInputMux.SelectTab(0)
         End If
 
-        If (CInt(TunerData.NumberOfInput) = 1 And CInt(TabCtrlInputMux.SelectedIndex) > 0) Then
+        If (TunerData.NumberOfInput = 1 And TabCtrlInputMux.SelectedIndex > 0) Then
             MsgBox(GlobalRM.GetString("strMsgNotInst"))
             TabCtrlInputMux.SelectTab(0)
         End If

@@ -254,7 +254,7 @@ Module MuxOutData
                     ' Frequencies are in kHz, and each output sits one bandwidth above the
                     ' previous one. For example, ChFreq=474000 and ChBw=8 give 474000, 482000,
                     ' 490000 and 498000.
-                    ArrayDacConfig(iout).OutFreq = ChFreq + CShort(iout * ChBw) * 1000
+                    ArrayDacConfig(iout).OutFreq = ChFreq + iout * ChBw * 1000
                     ArrayDacConfig(iout).ChSpaceBandwidth = ChBw
                 Next
             End If

@@ -146,7 +146,7 @@ Module TunerData
                 StringPart = CommandAnswer.Substring(IndexFirst, IndexLast - IndexFirst - 1)
                 OutStringLenght = StringPart.Length
                 TestString = StringPart.Substring(9, OutStringLenght - 9)
-                InputTuner(TunerID).SymbolRate = CType(CType(TestString, Double) / CType(1000, Double), Integer)    ' convert String to Integer in KHz
+                InputTuner(TunerID).SymbolRate = CType(CType(TestString, Double) / 1000, Integer)    ' convert String to Integer in KHz
             End If
 
             If CommandAnswer.Contains("Freq=") Then
@@ -157,7 +157,7 @@ Module TunerData
                 StringPart = CommandAnswer.Substring(IndexFirst, IndexLast - IndexFirst - 1)
                 OutStringLenght = StringPart.Length
                 TestString = StringPart.Substring(5, OutStringLenght - 5)
-                InputTuner(TunerID).Frequency = CType(CType(TestString, Double) / CType(1000, Double), Integer)
+                InputTuner(TunerID).Frequency = CType(CType(TestString, Double) / 1000, Integer)
             End If
 
             ' Power, C/N and BER are read only while locked. Otherwise they keep their last
@@ -176,7 +176,7 @@ Module TunerData
                 End If
                 ' get Carrier to Noise
                 If CommandAnswer.Contains("C/N=") Then
-                    IndexFirst = CType(CommandAnswer.IndexOf("C/N=", 0), Integer) + 4
+                    IndexFirst = CommandAnswer.IndexOf("C/N=", 0) + 4
                     ' Exactly two characters are taken, so "C/N=12.5" gives 12. With no Else, an
                     ' absent key keeps the previous value.
                     StringPart = CommandAnswer.Substring(IndexFirst, 2)
@@ -219,7 +219,7 @@ Module TunerData
             If CommandAnswer.Contains("Bandwidth=") Then
                 ' The bandwidth is stored in SymbolRate, and only one character is read:
                 ' "Bandwidth=8" gives 8.
-                IndexFirst = CType(CommandAnswer.IndexOf("Bandwidth=", 0), Integer) + 10
+                IndexFirst = CommandAnswer.IndexOf("Bandwidth=", 0) + 10
                 StringPart = CommandAnswer.Substring(IndexFirst, 1)
                 InputTuner(TunerID).SymbolRate = CType(StringPart, Integer)
             End If
