@@ -3,8 +3,6 @@ Imports System.Resources
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    'dichiaro inizio vettori e variabili del arte 14
-
     Private Sub CmbBoxCostOut4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbBoxCostOut4.SelectedIndexChanged
         ' Each output writes into ArrayDacConfig at its number minus one, so this box sets index
         ' 3. The stored value depends only on the list position, so reordering the combo items
