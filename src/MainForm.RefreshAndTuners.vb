@@ -267,8 +267,9 @@ Partial Public Class MainForm
                         MsgBox(GlobalRM.GetString("strMsgCodaPiena"))
                     End If
 
-                    ' Scaled by 1000, for example 1200 and 27500 become 1200000 and 27500000. This is Integer arithmetic: 45000 * 1000 fits,
-                    ' but the frequency must stay below 2147484 for the product to fit.
+                    ' Scaled by 1000, for example 1200 and 27500 become 1200000 and 27500000. This
+                    ' is Integer arithmetic: 45000 * 1000 fits, but the frequency must stay below
+                    ' 2147484 for the product to fit.
                     CommandToBoard = ">1 T 1 " & FreqInTuner1 * 1000 & " " & SymbolRateInTuner1 * 1000 & " " & "#" & vbCr
 
                     If (CmdSchedulerOnCOM.GetIfCmdsIntoQueueFull = False) Then
